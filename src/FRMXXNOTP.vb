@@ -428,7 +428,7 @@ Public Class FRMXXNOTP
                 ' Slots are found by control Name inside pnAll, so the designer names ceUserN,
                 ' cbCommN, cbPiaceN and cbFileN (N = 1 to 9) must stay as they are. A missing name
                 ' yields Nothing and the call on it throws.
-                DirectCast(Me.pnAll.Controls("ceUser" & nUtente), NTSXXMIUS).NTSSetParam(oMenu, , "BNXXNOTP", cleDittaCons)
+                DirectCast(Me.pnAll.Controls("ceUser" & nUtente), NTSXXMIUS).NTSSetParam(oMenu, "", "BNXXNOTP", cleDittaCons)
 
                 DirectCast(Me.pnAll.Controls("cbComm" & nUtente), NTSComboBox).SelectedValue = _
                         CLN__STD.NTSCStr(Me.dttNotifiche.Rows(nCont)("sn_notifycomm"))

@@ -11,14 +11,14 @@ Imports System.IO
 Imports DevExpress.XtraBars
 
 Partial Public Class NTSXXMESS
-    Inherits SOLNONEXUserControl
+    Inherits NTSUserControl
 
 #Region " Designer"
 #End Region
 
     Public Overridable Sub PULSANTI_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPermessi.MouseEnter, cmdAggDocu.MouseEnter, cmdAggUtenti.MouseEnter, cmdSiPiace.MouseEnter, cmdNoPiace.MouseEnter, cmdForsePiace.MouseEnter, cmdCommenta.MouseEnter, cmdNotifiche.MouseEnter
         Try
-            With CType(sender, SOLNONEXButton)
+            With CType(sender, NTSButton)
                 ' Only a button still showing the normal social colour is switched to the
                 ' alternate one. A button already in another colour keeps it.
                 If .Appearance.BackColor = oMenu.oSocialColorBack Then
@@ -37,7 +37,7 @@ Partial Public Class NTSXXMESS
         Try
             Dim oFrmPerm As FRMXXPERM
             Dim cl As New CLE__CLDP
-            oFrmPerm = SOLNONEXNewFormModal("FRMXXPERM")
+            oFrmPerm = NTSNewFormModal("FRMXXPERM")
 
             cl = New CLE__CLDP
             cl.ctlPar1 = dsTopic.Tables("SUPOSTT")
@@ -131,7 +131,7 @@ Partial Public Class NTSXXMESS
         Dim cl As New CLE__CLDP
         oFrm = Nothing
         Try
-            oFrm = SOLNONEXNewFormModal("FRMXXSELU")
+            oFrm = NTSNewFormModal("FRMXXSELU")
 
             If Not oFrm.Init(oMenu, cl, oParent.DittaCorrente, Nothing) Then
                 Exit Sub
@@ -196,8 +196,8 @@ Partial Public Class NTSXXMESS
                 ' already disposed sender and must only use it to identify or remove the panel.
                 oCleSoci.CancellaPost(lPostId, oMenu.getSocialFilesDir)
                 Me.Dispose()
-                RaiseEvent AggiornamentoInterfaccia(Me, New SOLNONEXEventArgs("", ""))
-                RaiseEvent ForzaAggiornamentoPost(Me, New SOLNONEXEventArgs("", ""))
+                RaiseEvent AggiornamentoInterfaccia(Me, New NTSEventArgs("", ""))
+                RaiseEvent ForzaAggiornamentoPost(Me, New NTSEventArgs("", ""))
             End If
         Catch ex As Exception
             Dim strMessage As String
@@ -245,7 +245,7 @@ Partial Public Class NTSXXMESS
         End Try
     End Sub
 
-    Public Overridable Sub FILE_Rimosso(ByVal sender As Object, ByRef e As SOLNONEXEventArgs)
+    Public Overridable Sub FILE_Rimosso(ByVal sender As Object, ByRef e As NTSEventArgs)
         Try
             Dim i As Integer
             Dim idSpd As Integer = -1
@@ -278,7 +278,7 @@ Partial Public Class NTSXXMESS
         Dim cl As New CLE__CLDP
         Try
             ' A new dialog replaces fdSelectFile on each click.
-            fdSelectFile = New SOLNONEXOpenFileDialog
+            fdSelectFile = New NTSOpenFileDialog
             fdSelectFile.oMenu = oMenu
             If fdSelectFile.ShowDialog = DialogResult.OK Then
                 ' NewRow only builds a row with the table's schema. The row is not added to
@@ -295,7 +295,7 @@ Partial Public Class NTSXXMESS
                 cl.strPar1 = fdSelectFile.FileName
                 cl.strPar2 = ""
                 cl.bPar5 = True
-                ctlTmp.SOLNONEXSetParam(oMenu, "", "BNXXNEWT", cl)
+                ctlTmp.NTSSetParam(oMenu, "", "BNXXNEWT", cl)
                 dr("spd_path") = ctlTmp.strFile
                 dr("spd_idfile") = ctlTmp.strId
                 ctlTmp.Dispose()
@@ -311,7 +311,7 @@ Partial Public Class NTSXXMESS
 
     Public Overridable Sub tlbWeb_Click(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbWeb.ItemClick
         Try
-            Dim oFrm As FRMXXWEBP = SOLNONEXNewFormModal("FRMXXWEBP")
+            Dim oFrm As FRMXXWEBP = NTSNewFormModal("FRMXXWEBP")
             If Not oFrm.Init(oMenu, Nothing, oParent.DittaCorrente, Nothing) Then
                 Exit Sub
             End If
@@ -339,7 +339,7 @@ Partial Public Class NTSXXMESS
         Dim oFrm As FRMXXSELD = Nothing
         Dim cl As New CLE__CLDP
         Try
-            oFrm = SOLNONEXNewFormModal("FRMXXSELD")
+            oFrm = NTSNewFormModal("FRMXXSELD")
             ' "G", "O" and "D" tell the selection form which kind of document to list. The same
             ' code is stored in spd_tipo.
             cl.strPar1 = "G"
@@ -375,7 +375,7 @@ Partial Public Class NTSXXMESS
         Dim oFrm As FRMXXSELD = Nothing
         Dim cl As New CLE__CLDP
         Try
-            oFrm = SOLNONEXNewFormModal("FRMXXSELD")
+            oFrm = NTSNewFormModal("FRMXXSELD")
             cl.strPar1 = "O"
             If Not oFrm.Init(oMenu, cl, oParent.DittaCorrente, Nothing) Then
                 Exit Sub
@@ -407,7 +407,7 @@ Partial Public Class NTSXXMESS
         Dim oFrm As FRMXXSELD = Nothing
         Dim cl As New CLE__CLDP
         Try
-            oFrm = SOLNONEXNewFormModal("FRMXXSELD")
+            oFrm = NTSNewFormModal("FRMXXSELD")
             cl.strPar1 = "D"
             If Not oFrm.Init(oMenu, cl, oParent.DittaCorrente, Nothing) Then
                 Exit Sub

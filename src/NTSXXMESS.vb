@@ -1,5 +1,5 @@
 Partial Public Class NTSXXMESS
-    Inherits SOLNONEXUserControl
+    Inherits NTSUserControl
 
     'Richiesto da Progettazione Windows Form
     Private components As System.ComponentModel.IContainer
@@ -8,50 +8,48 @@ Partial Public Class NTSXXMESS
     ''' WithEvents lets Handles clauses attach to these controls. Assigning a new instance moves the
     ''' handlers to it and detaches them from the old one.
     ''' </summary>
-    Public WithEvents pnAll As SytaVan.SOLNONEXPanel
-    Public WithEvents pnFill As SytaVan.SOLNONEXPanel
-    Public WithEvents pnBottom As SytaVan.SOLNONEXPanel
-    Public WithEvents pnTop As SytaVan.SOLNONEXPanel
-    Public WithEvents lbVisibile As SytaVan.SOLNONEXLabel
-    Public WithEvents pnRight As SytaVan.SOLNONEXPanel
+    Public WithEvents pnAll As SytaVan.NTSPanel
+    Public WithEvents pnFill As SytaVan.NTSPanel
+    Public WithEvents pnBottom As SytaVan.NTSPanel
+    Public WithEvents pnTop As SytaVan.NTSPanel
+    Public WithEvents lbVisibile As SytaVan.NTSLabel
+    Public WithEvents pnRight As SytaVan.NTSPanel
     Public WithEvents ceCreate As SytaVan.NTSXXMIUS
-    Public WithEvents lbDataCreazione As SytaVan.SOLNONEXLabel
-    Public WithEvents edPrimoMessaggio As SytaVan.SOLNONEXRichTextBox
-    Public WithEvents lbBorder As SytaVan.SOLNONEXLabel
-    Public WithEvents lbBackBottom As SytaVan.SOLNONEXLabel
-    Public WithEvents lbBackTop As SytaVan.SOLNONEXLabel
-    Public WithEvents cmdCommenta As SytaVan.SOLNONEXButton
-    Public WithEvents cmdForsePiace As SytaVan.SOLNONEXButton
-    Public WithEvents cmdNoPiace As SytaVan.SOLNONEXButton
-    Public WithEvents cmdSiPiace As SytaVan.SOLNONEXButton
-    Public WithEvents pnLeft As SytaVan.SOLNONEXPanel
-    Public WithEvents cmdPermessi As SytaVan.SOLNONEXButton
-    Public WithEvents cmdTuttiComm As SytaVan.SOLNONEXButton
-    Public WithEvents cmdAggDocu As SytaVan.SOLNONEXButton
-    Public WithEvents cmdAggUtenti As SytaVan.SOLNONEXButton
-    Public WithEvents lbWhiteLeft As SytaVan.SOLNONEXLabel
-    Public WithEvents lbBackLeft As SytaVan.SOLNONEXLabel
-    Public WithEvents lbWhiteRight As SytaVan.SOLNONEXLabel
-    Public WithEvents lbBackRight As SytaVan.SOLNONEXLabel
-    Public WithEvents lbOraCreazione As SytaVan.SOLNONEXLabel
-    Public WithEvents cmdEspandiFile As SytaVan.SOLNONEXButton
-    Public WithEvents cmdEspandiUtenti As SytaVan.SOLNONEXButton
-    Public WithEvents cmdNotifiche As SytaVan.SOLNONEXButton
-    Public WithEvents pnPiace As SytaVan.SOLNONEXPanel
-    Public WithEvents lbBackPiace As SytaVan.SOLNONEXLabel
-    Public WithEvents pnCancella As SytaVan.SOLNONEXPanel
-    Public WithEvents lbBackCancella As SytaVan.SOLNONEXLabel
-    Public WithEvents cmdDelete As SytaVan.SOLNONEXButton
-    Friend WithEvents SolnonexBarManager1 As SytaVan.SOLNONEXBarManager
-    Friend WithEvents SolnonexBar1 As SytaVan.SOLNONEXBar
+    Public WithEvents lbDataCreazione As SytaVan.NTSLabel
+    Public WithEvents edPrimoMessaggio As SytaVan.NTSRichTextBox
+    Public WithEvents lbBorder As SytaVan.NTSLabel
+    Public WithEvents lbBackBottom As SytaVan.NTSLabel
+    Public WithEvents lbBackTop As SytaVan.NTSLabel
+    Public WithEvents cmdCommenta As SytaVan.NTSButton
+    Public WithEvents cmdForsePiace As SytaVan.NTSButton
+    Public WithEvents cmdNoPiace As SytaVan.NTSButton
+    Public WithEvents cmdSiPiace As SytaVan.NTSButton
+    Public WithEvents pnLeft As SytaVan.NTSPanel
+    Public WithEvents cmdPermessi As SytaVan.NTSButton
+    Public WithEvents cmdTuttiComm As SytaVan.NTSButton
+    Public WithEvents cmdAggDocu As SytaVan.NTSButton
+    Public WithEvents cmdAggUtenti As SytaVan.NTSButton
+    Public WithEvents lbWhiteLeft As SytaVan.NTSLabel
+    Public WithEvents lbBackLeft As SytaVan.NTSLabel
+    Public WithEvents lbWhiteRight As SytaVan.NTSLabel
+    Public WithEvents lbBackRight As SytaVan.NTSLabel
+    Public WithEvents lbOraCreazione As SytaVan.NTSLabel
+    Public WithEvents cmdEspandiFile As SytaVan.NTSButton
+    Public WithEvents cmdEspandiUtenti As SytaVan.NTSButton
+    Public WithEvents cmdNotifiche As SytaVan.NTSButton
+    Public WithEvents pnPiace As SytaVan.NTSPanel
+    Public WithEvents lbBackPiace As SytaVan.NTSLabel
+    Public WithEvents pnCancella As SytaVan.NTSPanel
+    Public WithEvents lbBackCancella As SytaVan.NTSLabel
+    Public WithEvents cmdDelete As SytaVan.NTSButton
 
     ''' <summary>
     ''' These events can be raised only from within this class. Containers learn of interface
     ''' refreshes, forced post refreshes and finished initialization only by handling them.
     ''' </summary>
-    Public Event AggiornamentoInterfaccia As SOLNONEXEventHandler
-    Public Event ForzaAggiornamentoPost As SOLNONEXEventHandler
-    Public Event InitCompletato As SOLNONEXEventHandler
+    Public Event AggiornamentoInterfaccia As NTSEventHandler
+    Public Event ForzaAggiornamentoPost As NTSEventHandler
+    Public Event InitCompletato As NTSEventHandler
 
     Public oCallParams As CLE__CLDP
     Public oCleSoci As CLEXXSOCI

@@ -10,7 +10,6 @@ Imports SytaVan.CLE__APP
 Partial Public Class NTSXXNEWT
     Inherits SytaVan.NTSUserControl
 
-    Public Property NTSMenu As NTSBarSubItem
 
     ''' <summary>
     ''' This forwards RemoteEvent from oCleSoci to the parent form. It is attached once Init

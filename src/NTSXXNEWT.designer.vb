@@ -1,57 +1,57 @@
 Partial Class NTSXXNEWT
-    Inherits SytaVan.SOLNONEXUserControl
+    Inherits SytaVan.NTSUserControl
 
     'NOTA: la procedura che segue è richiesta da Progettazione moduli Windows Form
     'Può essere modificata in Progettazione moduli Windows Form.  
     'Non modificarla nell'editor del codice.
     Public Overridable Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(NTSXXNEWT))
-        Me.pnAll = New SytaVan.SOLNONEXPanel
-        Me.pnFill = New SytaVan.SOLNONEXPanel
-        Me.pnTestoFill = New SytaVan.SOLNONEXPanel
-        Me.edMessaggio = New SytaVan.SOLNONEXRichTextBox
-        Me.pnMessaggioTop = New SytaVan.SOLNONEXPanel
-        Me.pnTestoBottom = New SytaVan.SOLNONEXPanel
-        Me.cmdPermessi = New SytaVan.SOLNONEXButton
-        Me.cmdAnnulla = New SytaVan.SOLNONEXButton
-        Me.cmdConferma = New SytaVan.SOLNONEXButton
-        Me.cmdFont = New SytaVan.SOLNONEXButton
-        Me.cmdColore = New SytaVan.SOLNONEXButton
-        Me.lbBackColor2 = New SytaVan.SOLNONEXLabel
-        Me.imgDocContrai = New SytaVan.SOLNONEXPictureBox
-        Me.imgUserContrai = New SytaVan.SOLNONEXPictureBox
-        Me.pnLeft = New SytaVan.SOLNONEXPanel
-        Me.pnUserFill = New SytaVan.SOLNONEXPanel
-        Me.pnUserScroll = New SytaVan.SOLNONEXPanel
-        Me.grUser = New SytaVan.SOLNONEXGrid
-        Me.grvUser = New SytaVan.SOLNONEXGridView
-        Me.xx_user = New SytaVan.SOLNONEXGridColumn
-        Me.lbInfoUtenti = New SytaVan.SOLNONEXLabel
-        Me.lbBackColor5 = New SytaVan.SOLNONEXLabel
-        Me.lbBack6 = New SytaVan.SOLNONEXLabel
+        Me.pnAll = New SytaVan.NTSPanel
+        Me.pnFill = New SytaVan.NTSPanel
+        Me.pnTestoFill = New SytaVan.NTSPanel
+        Me.edMessaggio = New SytaVan.NTSRichTextBox
+        Me.pnMessaggioTop = New SytaVan.NTSPanel
+        Me.pnTestoBottom = New SytaVan.NTSPanel
+        Me.cmdPermessi = New SytaVan.NTSButton
+        Me.cmdAnnulla = New SytaVan.NTSButton
+        Me.cmdConferma = New SytaVan.NTSButton
+        Me.cmdFont = New SytaVan.NTSButton
+        Me.cmdColore = New SytaVan.NTSButton
+        Me.lbBackColor2 = New SytaVan.NTSLabel
+        Me.imgDocContrai = New SytaVan.NTSPictureBox
+        Me.imgUserContrai = New SytaVan.NTSPictureBox
+        Me.pnLeft = New SytaVan.NTSPanel
+        Me.pnUserFill = New SytaVan.NTSPanel
+        Me.pnUserScroll = New SytaVan.NTSPanel
+        Me.grUser = New SytaVan.NTSGrid
+        Me.grvUser = New SytaVan.NTSGridView
+        Me.xx_user = New SytaVan.NTSGridColumn
+        Me.lbInfoUtenti = New SytaVan.NTSLabel
+        Me.lbBackColor5 = New SytaVan.NTSLabel
+        Me.lbBack6 = New SytaVan.NTSLabel
         Me.vScrollUser = New SytaVan.NTSVScrollBarDvx
-        Me.pnUserBottom = New SytaVan.SOLNONEXPanel
-        Me.cmdAggLista = New SytaVan.SOLNONEXButton
-        Me.cmdNotifiche = New SytaVan.SOLNONEXButton
-        Me.cmdCancUser = New SytaVan.SOLNONEXButton
-        Me.cmdAggUser = New SytaVan.SOLNONEXButton
-        Me.lbBackColor1 = New SytaVan.SOLNONEXLabel
-        Me.pnRight = New SytaVan.SOLNONEXPanel
-        Me.pnFileFill = New SytaVan.SOLNONEXPanel
-        Me.pnFileScroll = New SytaVan.SOLNONEXPanel
-        Me.grFile = New SytaVan.SOLNONEXGrid
-        Me.grvFile = New SytaVan.SOLNONEXGridView
-        Me.xx_file = New SytaVan.SOLNONEXGridColumn
-        Me.lbBackColor4 = New SytaVan.SOLNONEXLabel
-        Me.lbBackColor7 = New SytaVan.SOLNONEXLabel
+        Me.pnUserBottom = New SytaVan.NTSPanel
+        Me.cmdAggLista = New SytaVan.NTSButton
+        Me.cmdNotifiche = New SytaVan.NTSButton
+        Me.cmdCancUser = New SytaVan.NTSButton
+        Me.cmdAggUser = New SytaVan.NTSButton
+        Me.lbBackColor1 = New SytaVan.NTSLabel
+        Me.pnRight = New SytaVan.NTSPanel
+        Me.pnFileFill = New SytaVan.NTSPanel
+        Me.pnFileScroll = New SytaVan.NTSPanel
+        Me.grFile = New SytaVan.NTSGrid
+        Me.grvFile = New SytaVan.NTSGridView
+        Me.xx_file = New SytaVan.NTSGridColumn
+        Me.lbBackColor4 = New SytaVan.NTSLabel
+        Me.lbBackColor7 = New SytaVan.NTSLabel
         Me.vScrollFile = New SytaVan.NTSVScrollBarDvx
-        Me.pnFileBottom = New SytaVan.SOLNONEXPanel
-        Me.cmdApriFile = New SytaVan.SOLNONEXButton
-        Me.cmdCancFile = New SytaVan.SOLNONEXButton
-        Me.cmdAggDocu = New SytaVan.SOLNONEXButton
-        Me.lbBackColor3 = New SytaVan.SOLNONEXLabel
-        Me.cdSelectColor = New SytaVan.SOLNONEXColorDialog
-        Me.fdSelectFont = New SytaVan.SOLNONEXFontDialog
+        Me.pnFileBottom = New SytaVan.NTSPanel
+        Me.cmdApriFile = New SytaVan.NTSButton
+        Me.cmdCancFile = New SytaVan.NTSButton
+        Me.cmdAggDocu = New SytaVan.NTSButton
+        Me.lbBackColor3 = New SytaVan.NTSLabel
+        Me.cdSelectColor = New SytaVan.NTSColorDialog
+        Me.fdSelectFont = New SytaVan.NTSFontDialog
         Me.barDockControlTop = New DevExpress.XtraBars.BarDockControl
         Me.barDockControlBottom = New DevExpress.XtraBars.BarDockControl
         Me.barDockControlLeft = New DevExpress.XtraBars.BarDockControl
@@ -104,7 +104,7 @@ Partial Class NTSXXNEWT
         Me.pnAll.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnAll.Location = New System.Drawing.Point(0, 0)
         Me.pnAll.Name = "pnAll"
-        Me.pnAll.SOLNONEXActiveTrasparency = True
+        Me.pnAll.NTSActiveTrasparency = True
         Me.pnAll.Size = New System.Drawing.Size(600, 220)
         Me.pnAll.TabIndex = 0
         Me.pnAll.Text = "SolnonexPanel1"
@@ -122,7 +122,7 @@ Partial Class NTSXXNEWT
         Me.pnFill.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnFill.Location = New System.Drawing.Point(192, 0)
         Me.pnFill.Name = "pnFill"
-        Me.pnFill.SOLNONEXActiveTrasparency = True
+        Me.pnFill.NTSActiveTrasparency = True
         Me.pnFill.Size = New System.Drawing.Size(250, 220)
         Me.pnFill.TabIndex = 2
         Me.pnFill.Text = "SolnonexPanel1"
@@ -140,7 +140,7 @@ Partial Class NTSXXNEWT
         Me.pnTestoFill.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.pnTestoFill.LookAndFeel.UseDefaultLookAndFeel = False
         Me.pnTestoFill.Name = "pnTestoFill"
-        Me.pnTestoFill.SOLNONEXActiveTrasparency = True
+        Me.pnTestoFill.NTSActiveTrasparency = True
         Me.pnTestoFill.Size = New System.Drawing.Size(250, 182)
         Me.pnTestoFill.TabIndex = 2
         Me.pnTestoFill.Text = "SolnonexPanel1"
@@ -171,7 +171,7 @@ Partial Class NTSXXNEWT
         Me.pnMessaggioTop.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.pnMessaggioTop.LookAndFeel.UseDefaultLookAndFeel = False
         Me.pnMessaggioTop.Name = "pnMessaggioTop"
-        Me.pnMessaggioTop.SOLNONEXActiveTrasparency = True
+        Me.pnMessaggioTop.NTSActiveTrasparency = True
         Me.pnMessaggioTop.Size = New System.Drawing.Size(266, 34)
         Me.pnMessaggioTop.TabIndex = 3
         Me.pnMessaggioTop.Text = "SolnonexPanel1"
@@ -192,7 +192,7 @@ Partial Class NTSXXNEWT
         Me.pnTestoBottom.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.pnTestoBottom.Location = New System.Drawing.Point(0, 182)
         Me.pnTestoBottom.Name = "pnTestoBottom"
-        Me.pnTestoBottom.SOLNONEXActiveTrasparency = True
+        Me.pnTestoBottom.NTSActiveTrasparency = True
         Me.pnTestoBottom.Size = New System.Drawing.Size(250, 38)
         Me.pnTestoBottom.TabIndex = 1
         Me.pnTestoBottom.Text = "SolnonexPanel1"
@@ -211,7 +211,7 @@ Partial Class NTSXXNEWT
         Me.cmdPermessi.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.cmdPermessi.LookAndFeel.UseDefaultLookAndFeel = False
         Me.cmdPermessi.Name = "cmdPermessi"
-        Me.cmdPermessi.SOLNONEXContextMenu = Nothing
+        Me.cmdPermessi.NTSContextMenu = Nothing
         Me.cmdPermessi.Size = New System.Drawing.Size(40, 36)
         Me.cmdPermessi.TabIndex = 14
         Me.cmdPermessi.ToolTip = "Imposta permessi"
@@ -228,7 +228,7 @@ Partial Class NTSXXNEWT
         Me.cmdAnnulla.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.cmdAnnulla.LookAndFeel.UseDefaultLookAndFeel = False
         Me.cmdAnnulla.Name = "cmdAnnulla"
-        Me.cmdAnnulla.SOLNONEXContextMenu = Nothing
+        Me.cmdAnnulla.NTSContextMenu = Nothing
         Me.cmdAnnulla.Size = New System.Drawing.Size(56, 36)
         Me.cmdAnnulla.TabIndex = 13
         Me.cmdAnnulla.Text = "Annulla"
@@ -246,7 +246,7 @@ Partial Class NTSXXNEWT
         Me.cmdConferma.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.cmdConferma.LookAndFeel.UseDefaultLookAndFeel = False
         Me.cmdConferma.Name = "cmdConferma"
-        Me.cmdConferma.SOLNONEXContextMenu = Nothing
+        Me.cmdConferma.NTSContextMenu = Nothing
         Me.cmdConferma.Size = New System.Drawing.Size(62, 36)
         Me.cmdConferma.TabIndex = 12
         Me.cmdConferma.Text = "Pubblica"
@@ -266,7 +266,7 @@ Partial Class NTSXXNEWT
         Me.cmdFont.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.cmdFont.LookAndFeel.UseDefaultLookAndFeel = False
         Me.cmdFont.Name = "cmdFont"
-        Me.cmdFont.SOLNONEXContextMenu = Nothing
+        Me.cmdFont.NTSContextMenu = Nothing
         Me.cmdFont.Size = New System.Drawing.Size(40, 36)
         Me.cmdFont.TabIndex = 11
         Me.cmdFont.ToolTip = "Cambia font"
@@ -285,7 +285,7 @@ Partial Class NTSXXNEWT
         Me.cmdColore.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.cmdColore.LookAndFeel.UseDefaultLookAndFeel = False
         Me.cmdColore.Name = "cmdColore"
-        Me.cmdColore.SOLNONEXContextMenu = Nothing
+        Me.cmdColore.NTSContextMenu = Nothing
         Me.cmdColore.Size = New System.Drawing.Size(40, 36)
         Me.cmdColore.TabIndex = 8
         Me.cmdColore.ToolTip = "Cambia colore"
@@ -296,7 +296,7 @@ Partial Class NTSXXNEWT
         Me.lbBackColor2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lbBackColor2.Location = New System.Drawing.Point(0, 0)
         Me.lbBackColor2.Name = "lbBackColor2"
-        Me.lbBackColor2.SOLNONEXDbField = ""
+        Me.lbBackColor2.NTSDbField = ""
         Me.lbBackColor2.Size = New System.Drawing.Size(250, 38)
         Me.lbBackColor2.TabIndex = 19
         Me.lbBackColor2.Tooltip = ""
@@ -310,7 +310,7 @@ Partial Class NTSXXNEWT
         Me.imgDocContrai.EditValue = resources.GetObject("imgDocContrai.EditValue")
         Me.imgDocContrai.Location = New System.Drawing.Point(442, 0)
         Me.imgDocContrai.Name = "imgDocContrai"
-        Me.imgDocContrai.SOLNONEXContextMenu = Nothing
+        Me.imgDocContrai.NTSContextMenu = Nothing
         Me.imgDocContrai.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.imgDocContrai.Properties.Appearance.Options.UseBackColor = True
         Me.imgDocContrai.Properties.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
@@ -327,7 +327,7 @@ Partial Class NTSXXNEWT
         Me.imgUserContrai.EditValue = resources.GetObject("imgUserContrai.EditValue")
         Me.imgUserContrai.Location = New System.Drawing.Point(184, 0)
         Me.imgUserContrai.Name = "imgUserContrai"
-        Me.imgUserContrai.SOLNONEXContextMenu = Nothing
+        Me.imgUserContrai.NTSContextMenu = Nothing
         Me.imgUserContrai.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.imgUserContrai.Properties.Appearance.Options.UseBackColor = True
         Me.imgUserContrai.Properties.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
@@ -349,7 +349,7 @@ Partial Class NTSXXNEWT
         Me.pnLeft.Dock = System.Windows.Forms.DockStyle.Left
         Me.pnLeft.Location = New System.Drawing.Point(0, 0)
         Me.pnLeft.Name = "pnLeft"
-        Me.pnLeft.SOLNONEXActiveTrasparency = True
+        Me.pnLeft.NTSActiveTrasparency = True
         Me.pnLeft.Size = New System.Drawing.Size(184, 220)
         Me.pnLeft.TabIndex = 1
         Me.pnLeft.Text = "SolnonexPanel1"
@@ -368,7 +368,7 @@ Partial Class NTSXXNEWT
         Me.pnUserFill.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.pnUserFill.LookAndFeel.UseDefaultLookAndFeel = False
         Me.pnUserFill.Name = "pnUserFill"
-        Me.pnUserFill.SOLNONEXActiveTrasparency = True
+        Me.pnUserFill.NTSActiveTrasparency = True
         Me.pnUserFill.Size = New System.Drawing.Size(167, 182)
         Me.pnUserFill.TabIndex = 1
         Me.pnUserFill.Text = "SolnonexPanel1"
@@ -389,7 +389,7 @@ Partial Class NTSXXNEWT
         Me.pnUserScroll.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.pnUserScroll.LookAndFeel.UseDefaultLookAndFeel = False
         Me.pnUserScroll.Name = "pnUserScroll"
-        Me.pnUserScroll.SOLNONEXActiveTrasparency = True
+        Me.pnUserScroll.NTSActiveTrasparency = True
         Me.pnUserScroll.Size = New System.Drawing.Size(167, 182)
         Me.pnUserScroll.TabIndex = 1
         Me.pnUserScroll.Text = "SolnonexPanel1"
@@ -413,10 +413,10 @@ Partial Class NTSXXNEWT
         Me.grvUser.GroupFooterShowMode = DevExpress.XtraGrid.Views.Grid.GroupFooterShowMode.Hidden
         Me.grvUser.MinRowHeight = 14
         Me.grvUser.Name = "grvUser"
-        Me.grvUser.SOLNONEXAllowDelete = True
-        Me.grvUser.SOLNONEXAllowInsert = True
-        Me.grvUser.SOLNONEXAllowUpdate = True
-        Me.grvUser.SOLNONEXMenuContext = Nothing
+        Me.grvUser.NTSAllowDelete = True
+        Me.grvUser.NTSAllowInsert = True
+        Me.grvUser.NTSAllowUpdate = True
+        Me.grvUser.NTSMenuContext = Nothing
         Me.grvUser.OptionsCustomization.AllowRowSizing = True
         Me.grvUser.OptionsFilter.AllowFilterEditor = False
         Me.grvUser.OptionsNavigation.EnterMoveNextColumn = True
@@ -438,10 +438,10 @@ Partial Class NTSXXNEWT
         Me.xx_user.FieldName = "xx_user"
         Me.xx_user.FilterMode = DevExpress.XtraGrid.ColumnFilterMode.DisplayText
         Me.xx_user.Name = "xx_user"
-        Me.xx_user.SOLNONEXRepositoryComboBox = Nothing
-        Me.xx_user.SOLNONEXRepositoryItemCheck = Nothing
-        Me.xx_user.SOLNONEXRepositoryItemMemo = Nothing
-        Me.xx_user.SOLNONEXRepositoryItemText = Nothing
+        Me.xx_user.NTSRepositoryComboBox = Nothing
+        Me.xx_user.NTSRepositoryItemCheck = Nothing
+        Me.xx_user.NTSRepositoryItemMemo = Nothing
+        Me.xx_user.NTSRepositoryItemText = Nothing
         Me.xx_user.OptionsColumn.AllowSort = DevExpress.Utils.DefaultBoolean.[False]
         Me.xx_user.OptionsFilter.AllowFilter = False
         Me.xx_user.Visible = True
@@ -456,7 +456,7 @@ Partial Class NTSXXNEWT
         Me.lbInfoUtenti.ForeColor = System.Drawing.Color.White
         Me.lbInfoUtenti.Location = New System.Drawing.Point(0, 0)
         Me.lbInfoUtenti.Name = "lbInfoUtenti"
-        Me.lbInfoUtenti.SOLNONEXDbField = ""
+        Me.lbInfoUtenti.NTSDbField = ""
         Me.lbInfoUtenti.Size = New System.Drawing.Size(167, 117)
         Me.lbInfoUtenti.TabIndex = 0
         Me.lbInfoUtenti.Text = "Il messaggio sarà visibile da tutti." & vbCrLf & vbCrLf & "Per limitare l'accesso a solo alcuni utent" & _
@@ -471,7 +471,7 @@ Partial Class NTSXXNEWT
         Me.lbBackColor5.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lbBackColor5.Location = New System.Drawing.Point(0, 0)
         Me.lbBackColor5.Name = "lbBackColor5"
-        Me.lbBackColor5.SOLNONEXDbField = ""
+        Me.lbBackColor5.NTSDbField = ""
         Me.lbBackColor5.Size = New System.Drawing.Size(167, 182)
         Me.lbBackColor5.TabIndex = 19
         Me.lbBackColor5.Tooltip = ""
@@ -483,7 +483,7 @@ Partial Class NTSXXNEWT
         Me.lbBack6.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lbBack6.Location = New System.Drawing.Point(0, 0)
         Me.lbBack6.Name = "lbBack6"
-        Me.lbBack6.SOLNONEXDbField = ""
+        Me.lbBack6.NTSDbField = ""
         Me.lbBack6.Size = New System.Drawing.Size(167, 182)
         Me.lbBack6.TabIndex = 20
         Me.lbBack6.Tooltip = ""
@@ -513,7 +513,7 @@ Partial Class NTSXXNEWT
         Me.pnUserBottom.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.pnUserBottom.Location = New System.Drawing.Point(0, 182)
         Me.pnUserBottom.Name = "pnUserBottom"
-        Me.pnUserBottom.SOLNONEXActiveTrasparency = True
+        Me.pnUserBottom.NTSActiveTrasparency = True
         Me.pnUserBottom.Size = New System.Drawing.Size(184, 38)
         Me.pnUserBottom.TabIndex = 0
         Me.pnUserBottom.Text = "SolnonexPanel1"
@@ -532,7 +532,7 @@ Partial Class NTSXXNEWT
         Me.cmdAggLista.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.cmdAggLista.LookAndFeel.UseDefaultLookAndFeel = False
         Me.cmdAggLista.Name = "cmdAggLista"
-        Me.cmdAggLista.SOLNONEXContextMenu = Nothing
+        Me.cmdAggLista.NTSContextMenu = Nothing
         Me.cmdAggLista.Size = New System.Drawing.Size(40, 36)
         Me.cmdAggLista.TabIndex = 20
         Me.cmdAggLista.ToolTip = "Seleziona utenti"
@@ -551,7 +551,7 @@ Partial Class NTSXXNEWT
         Me.cmdNotifiche.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.cmdNotifiche.LookAndFeel.UseDefaultLookAndFeel = False
         Me.cmdNotifiche.Name = "cmdNotifiche"
-        Me.cmdNotifiche.SOLNONEXContextMenu = Nothing
+        Me.cmdNotifiche.NTSContextMenu = Nothing
         Me.cmdNotifiche.Size = New System.Drawing.Size(40, 36)
         Me.cmdNotifiche.TabIndex = 19
         Me.cmdNotifiche.ToolTip = "Configurazione notifiche"
@@ -569,7 +569,7 @@ Partial Class NTSXXNEWT
         Me.cmdCancUser.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.cmdCancUser.LookAndFeel.UseDefaultLookAndFeel = False
         Me.cmdCancUser.Name = "cmdCancUser"
-        Me.cmdCancUser.SOLNONEXContextMenu = Nothing
+        Me.cmdCancUser.NTSContextMenu = Nothing
         Me.cmdCancUser.Size = New System.Drawing.Size(40, 36)
         Me.cmdCancUser.TabIndex = 17
         Me.cmdCancUser.ToolTip = "Escludi utente dal post"
@@ -588,7 +588,7 @@ Partial Class NTSXXNEWT
         Me.cmdAggUser.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.cmdAggUser.LookAndFeel.UseDefaultLookAndFeel = False
         Me.cmdAggUser.Name = "cmdAggUser"
-        Me.cmdAggUser.SOLNONEXContextMenu = Nothing
+        Me.cmdAggUser.NTSContextMenu = Nothing
         Me.cmdAggUser.Size = New System.Drawing.Size(40, 36)
         Me.cmdAggUser.TabIndex = 16
         Me.cmdAggUser.ToolTip = "Seleziona utenti"
@@ -599,7 +599,7 @@ Partial Class NTSXXNEWT
         Me.lbBackColor1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lbBackColor1.Location = New System.Drawing.Point(0, 0)
         Me.lbBackColor1.Name = "lbBackColor1"
-        Me.lbBackColor1.SOLNONEXDbField = ""
+        Me.lbBackColor1.NTSDbField = ""
         Me.lbBackColor1.Size = New System.Drawing.Size(184, 38)
         Me.lbBackColor1.TabIndex = 18
         Me.lbBackColor1.Tooltip = ""
@@ -618,7 +618,7 @@ Partial Class NTSXXNEWT
         Me.pnRight.Dock = System.Windows.Forms.DockStyle.Right
         Me.pnRight.Location = New System.Drawing.Point(450, 0)
         Me.pnRight.Name = "pnRight"
-        Me.pnRight.SOLNONEXActiveTrasparency = True
+        Me.pnRight.NTSActiveTrasparency = True
         Me.pnRight.Size = New System.Drawing.Size(150, 220)
         Me.pnRight.TabIndex = 0
         Me.pnRight.Text = "SolnonexPanel1"
@@ -637,7 +637,7 @@ Partial Class NTSXXNEWT
         Me.pnFileFill.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.pnFileFill.LookAndFeel.UseDefaultLookAndFeel = False
         Me.pnFileFill.Name = "pnFileFill"
-        Me.pnFileFill.SOLNONEXActiveTrasparency = True
+        Me.pnFileFill.NTSActiveTrasparency = True
         Me.pnFileFill.Size = New System.Drawing.Size(133, 182)
         Me.pnFileFill.TabIndex = 3
         '
@@ -656,7 +656,7 @@ Partial Class NTSXXNEWT
         Me.pnFileScroll.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.pnFileScroll.LookAndFeel.UseDefaultLookAndFeel = False
         Me.pnFileScroll.Name = "pnFileScroll"
-        Me.pnFileScroll.SOLNONEXActiveTrasparency = True
+        Me.pnFileScroll.NTSActiveTrasparency = True
         Me.pnFileScroll.Size = New System.Drawing.Size(133, 181)
         Me.pnFileScroll.TabIndex = 0
         Me.pnFileScroll.Text = "SolnonexPanel1"
@@ -681,10 +681,10 @@ Partial Class NTSXXNEWT
         Me.grvFile.GroupFooterShowMode = DevExpress.XtraGrid.Views.Grid.GroupFooterShowMode.Hidden
         Me.grvFile.MinRowHeight = 14
         Me.grvFile.Name = "grvFile"
-        Me.grvFile.SOLNONEXAllowDelete = True
-        Me.grvFile.SOLNONEXAllowInsert = True
-        Me.grvFile.SOLNONEXAllowUpdate = True
-        Me.grvFile.SOLNONEXMenuContext = Nothing
+        Me.grvFile.NTSAllowDelete = True
+        Me.grvFile.NTSAllowInsert = True
+        Me.grvFile.NTSAllowUpdate = True
+        Me.grvFile.NTSMenuContext = Nothing
         Me.grvFile.OptionsCustomization.AllowRowSizing = True
         Me.grvFile.OptionsFilter.AllowFilterEditor = False
         Me.grvFile.OptionsNavigation.EnterMoveNextColumn = True
@@ -707,10 +707,10 @@ Partial Class NTSXXNEWT
         Me.xx_file.FieldName = "xx_file"
         Me.xx_file.FilterMode = DevExpress.XtraGrid.ColumnFilterMode.DisplayText
         Me.xx_file.Name = "xx_file"
-        Me.xx_file.SOLNONEXRepositoryComboBox = Nothing
-        Me.xx_file.SOLNONEXRepositoryItemCheck = Nothing
-        Me.xx_file.SOLNONEXRepositoryItemMemo = Nothing
-        Me.xx_file.SOLNONEXRepositoryItemText = Nothing
+        Me.xx_file.NTSRepositoryComboBox = Nothing
+        Me.xx_file.NTSRepositoryItemCheck = Nothing
+        Me.xx_file.NTSRepositoryItemMemo = Nothing
+        Me.xx_file.NTSRepositoryItemText = Nothing
         Me.xx_file.OptionsColumn.AllowSort = DevExpress.Utils.DefaultBoolean.[False]
         Me.xx_file.OptionsFilter.AllowFilter = False
         Me.xx_file.Visible = True
@@ -723,7 +723,7 @@ Partial Class NTSXXNEWT
         Me.lbBackColor4.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lbBackColor4.Location = New System.Drawing.Point(0, 0)
         Me.lbBackColor4.Name = "lbBackColor4"
-        Me.lbBackColor4.SOLNONEXDbField = ""
+        Me.lbBackColor4.NTSDbField = ""
         Me.lbBackColor4.Size = New System.Drawing.Size(133, 181)
         Me.lbBackColor4.TabIndex = 19
         Me.lbBackColor4.Tooltip = ""
@@ -735,7 +735,7 @@ Partial Class NTSXXNEWT
         Me.lbBackColor7.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lbBackColor7.Location = New System.Drawing.Point(0, 0)
         Me.lbBackColor7.Name = "lbBackColor7"
-        Me.lbBackColor7.SOLNONEXDbField = ""
+        Me.lbBackColor7.NTSDbField = ""
         Me.lbBackColor7.Size = New System.Drawing.Size(133, 182)
         Me.lbBackColor7.TabIndex = 20
         Me.lbBackColor7.Tooltip = ""
@@ -764,7 +764,7 @@ Partial Class NTSXXNEWT
         Me.pnFileBottom.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.pnFileBottom.Location = New System.Drawing.Point(0, 182)
         Me.pnFileBottom.Name = "pnFileBottom"
-        Me.pnFileBottom.SOLNONEXActiveTrasparency = True
+        Me.pnFileBottom.NTSActiveTrasparency = True
         Me.pnFileBottom.Size = New System.Drawing.Size(150, 38)
         Me.pnFileBottom.TabIndex = 2
         Me.pnFileBottom.Text = "SolnonexPanel1"
@@ -782,7 +782,7 @@ Partial Class NTSXXNEWT
         Me.cmdApriFile.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.cmdApriFile.LookAndFeel.UseDefaultLookAndFeel = False
         Me.cmdApriFile.Name = "cmdApriFile"
-        Me.cmdApriFile.SOLNONEXContextMenu = Nothing
+        Me.cmdApriFile.NTSContextMenu = Nothing
         Me.cmdApriFile.Size = New System.Drawing.Size(40, 36)
         Me.cmdApriFile.TabIndex = 20
         Me.cmdApriFile.ToolTip = "Apri"
@@ -800,7 +800,7 @@ Partial Class NTSXXNEWT
         Me.cmdCancFile.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.cmdCancFile.LookAndFeel.UseDefaultLookAndFeel = False
         Me.cmdCancFile.Name = "cmdCancFile"
-        Me.cmdCancFile.SOLNONEXContextMenu = Nothing
+        Me.cmdCancFile.NTSContextMenu = Nothing
         Me.cmdCancFile.Size = New System.Drawing.Size(40, 36)
         Me.cmdCancFile.TabIndex = 18
         Me.cmdCancFile.ToolTip = "Cancella collegamento"
@@ -819,7 +819,7 @@ Partial Class NTSXXNEWT
         Me.cmdAggDocu.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.UltraFlat
         Me.cmdAggDocu.LookAndFeel.UseDefaultLookAndFeel = False
         Me.cmdAggDocu.Name = "cmdAggDocu"
-        Me.cmdAggDocu.SOLNONEXContextMenu = Nothing
+        Me.cmdAggDocu.NTSContextMenu = Nothing
         Me.cmdAggDocu.Size = New System.Drawing.Size(40, 36)
         Me.cmdAggDocu.TabIndex = 15
         Me.cmdAggDocu.ToolTip = "Aggiungi collegamento"
@@ -830,7 +830,7 @@ Partial Class NTSXXNEWT
         Me.lbBackColor3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lbBackColor3.Location = New System.Drawing.Point(0, 0)
         Me.lbBackColor3.Name = "lbBackColor3"
-        Me.lbBackColor3.SOLNONEXDbField = ""
+        Me.lbBackColor3.NTSDbField = ""
         Me.lbBackColor3.Size = New System.Drawing.Size(150, 38)
         Me.lbBackColor3.TabIndex = 19
         Me.lbBackColor3.Tooltip = ""
