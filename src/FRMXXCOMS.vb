@@ -557,6 +557,10 @@ Partial Public Class FRMXXCOMS
             ' PreparaDatiConfigNotifichePost prepared in dsTopic.
             clpParam.ctlPar1 = dsTopic.Tables("SUPOSTN")
             oMenu.RunChild("SytaVan", "FRMXXNOTP", "", DittaCorrente, "", "BNXXSOCI", clpParam, "", True, True)
+            For Each dtrRow In dsTopic.Tables("SUPOSTN").Rows
+                dtrRow("sn_postid") = lPostId
+            Next
+            oCleSoci.SalvaConfigNotifichePost(dsTopic.Tables("SUPOSTN"))
 
         Catch ex As Exception
             Call GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)

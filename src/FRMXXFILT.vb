@@ -317,19 +317,19 @@ Partial Public Class FRMXXFILT
 
                         Case "#", "$", "H", "O", "Q", "R", "V", "X", "Y"
                             frm1 = CType(Me.NTSNewFormModal("FRMXXSEOR"), FRMXXSEOR)
-                            oCallParams = New CLE__CLDP
-                            oCallParams.strPar1 = cbXx_allegati.SelectedValue.ToString
-                            oCallParams.strPar2 = edXx_serie.Text
-                            oCallParams.strPar3 = NTSCStr(IIf(edXx_anno.Text = "0", Now.Year, edXx_anno.Text))
-                            frm1.Init(oMenu, oCallParams, DittaCorrente)
+                            CldP = New CLE__CLDP
+                            CldP.strPar1 = cbXx_allegati.SelectedValue.ToString
+                            CldP.strPar2 = edXx_serie.Text
+                            CldP.strPar3 = NTSCStr(IIf(edXx_anno.Text = "0", Now.Year, edXx_anno.Text))
+                            frm1.Init(oMenu, CldP, DittaCorrente)
 
                             frm1.InitEntity(oCleSoci)
                             frm1.ShowDialog()
-                            If oCallParams.bPar1 = False Then Exit Sub
+                            If CldP.bPar1 = False Then Exit Sub
 
                             edXx_anno.NTSTextDB = NTSCStr(IIf(edXx_anno.Text = "0", Now.Year, edXx_anno.Text))
-                            edXx_serie.NTSTextDB = oCallParams.strPar2
-                            edXx_num.NTSTextDB = oCallParams.strPar4
+                            edXx_serie.NTSTextDB = CldP.strPar2
+                            edXx_num.NTSTextDB = CldP.strPar4
 
                     End Select
                 Else

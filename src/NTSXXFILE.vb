@@ -148,7 +148,7 @@ Partial Public Class NTSXXFILE
             Dim lPunti As Integer
 
             For i = 1 To Len(strFile)
-                If Mid(strFile, i, 1) = "\" Then
+                If Mid(strFile, i, 1) = "\" Or Mid(strFile, i, 1) = "/" Then
                     lPunti = i
                 End If
             Next i

@@ -419,7 +419,7 @@ Partial Public Class NTSXXNEWT
 
                 Else
 
-                    AggiungiFile("", oFile.strId)
+                    AggiungiFile(oFile.strFile, oFile.strId)
 
                 End If
             ElseIf e.Data.GetDataPresent("FileNameW") Then

@@ -176,7 +176,7 @@ Partial Public Class NTSXXNEWT
                     oCle = oRow("xx_tag")
                     ' A starts at 0, so spd_riga numbers the references 1, 2, 3 in table order.
                     oRowx.Item("spd_riga") = A + 1
-                    ' Types with no case below (L, P and others) get only spd_riga and spd_tipo.
+                    ' Types with no case below (P and others) get only spd_riga and spd_tipo.
                     oRowx.Item("spd_tipo") = oCle.strPar1
 
                     Select Case oCle.strPar1
@@ -216,6 +216,9 @@ Partial Public Class NTSXXNEWT
                         Case "C"
                             oRowx.Item("codditt") = oCle.strPar2
                             oRowx.Item("spd_conto") = CLN__STD.NTSCInt(oCle.dPar1)
+                        Case "S", "L", "Y", "K"
+                            oRowx.Item("codditt") = oCle.strPar2
+                            oRowx.Item("spd_int1") = CLN__STD.NTSCInt(oCle.dPar1)
                     End Select
                     oRowx = Nothing
                     A += 1
@@ -288,6 +291,10 @@ Partial Public Class NTSXXNEWT
                                 Case "C"
                                     oRowx.Item("codditt") = CLN__STD.NTSCStr(oDoc.dttConto.Rows(0).Item("codditt"))
                                     oRowx.Item("spd_conto") = CLN__STD.NTSCInt(oDoc.dttConto.Rows(0).Item("an_conto"))
+
+                                Case "S", "L", "Y", "K"
+                                    oRowx.Item("codditt") = oDoc.oCallParams.strPar2
+                                    oRowx.Item("spd_int1") = CLN__STD.NTSCInt(oDoc.oCallParams.dPar1)
 
                             End Select
 

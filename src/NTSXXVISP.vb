@@ -307,8 +307,8 @@ Public Class NTSXXVISP
             ' Nothing happens when no row is selected.
             If grvNotizie.NTSGetCurrentDataRow() Is Nothing Then Exit Sub
             Dim oChildParam As New CLE__CLDP()
-            oChildParam.strOpen = grvNotizie.NTSGetCurrentDataRow()("spt_postid").ToString
-            oMenu.RunChild("SytaVan", "FRMXXNEWP", _
+            oChildParam.dPar1 = CLN__STD.NTSCInt(grvNotizie.NTSGetCurrentDataRow()("spt_postid"))
+            oMenu.RunChild("SytaVan", "FRMXXCOMS", _
                            "", _
                            oParent.DittaCorrente, "", "BNXXSOCI", oChildParam, "", True, True)
         Catch ex As Exception

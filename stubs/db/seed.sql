@@ -23,3 +23,11 @@ INSERT INTO leads VALUES ('PROVA', 1, 'Lead Delta', 10010002);
 INSERT INTO opportun VALUES ('PROVA', 1, 1, 'Opportunità Delta');
 INSERT INTO cract VALUES ('PROVA', 1, 'Telefonata cliente Alfa');
 INSERT INTO wssques VALUES (100, 'MARIO.ROSSI', 'B', 'Errore in stampa');
+-- admin's relation lists (the add-on only renames them) and two private conversations (written by the host's FRMSUMESS)
+INSERT INTO tabsuli VALUES (1, 'Colleghi', 'admin'), (2, 'Clienti', 'admin');
+INSERT INTO surelaz (sur_relid, sur_opnome1, sur_opnome2) VALUES (1, 'admin', 'MARIO.ROSSI'), (2, 'admin', 'ANNA.VERDI'), (3, 'admin', 'LUCA.BIANCHI');
+INSERT INTO surelazl VALUES (1, 1), (2, 2);
+INSERT INTO sumsgt VALUES (1, 'MARIO.ROSSI', now() - interval '1 day'), (2, 'ANNA.VERDI', now());
+INSERT INTO sumsgd VALUES (1, 1, 'MARIO.ROSSI'), (1, 2, 'admin'), (1, 3, 'ANNA.VERDI'), (1, 4, 'LUCA.BIANCHI'), (2, 1, 'ANNA.VERDI'), (2, 2, 'MARIO.ROSSI');
+INSERT INTO sumsgr VALUES (1, 1, 'MARIO.ROSSI', 'Domani riunione alle 10 in sala grande.', now() - interval '1 day'), (1, 2, 'admin', 'Ci sarò, grazie.', now()),
+  (2, 1, 'ANNA.VERDI', 'Mi mandi l''offerta aggiornata?', now());
