@@ -14,6 +14,12 @@ Partial Public Class CLEXXSOCI
 
 #Region " ERP records "
 
+    ''' <summary>As Errore, but silent when a tile's loading thread is aborted (the tile is going away).</summary>
+    Protected Sub ErroreErp(ByVal ex As Exception)
+        If TypeOf ex Is Threading.ThreadAbortException Then Return
+        Errore(ex)
+    End Sub
+
     ''' <summary>Document header (TESTMAG); 0 rows when it does not exist. Blank series match "".</summary>
     Public Overridable Function GetTestmag(ByVal strDitta As String, ByVal strTipork As String, ByVal lAnno As Integer, ByVal strSerie As String, ByVal lNumdoc As Integer, ByRef dtt As DataTable) As Boolean
         Try
@@ -22,7 +28,7 @@ Partial Public Class CLEXXSOCI
                         If(strDitta, ""), If(strTipork, ""), lAnno, If(strSerie, ""), lNumdoc)
             Return True
         Catch ex As Exception
-            Errore(ex)
+            ErroreErp(ex)
             Return False
         End Try
     End Function
@@ -35,7 +41,7 @@ Partial Public Class CLEXXSOCI
                         If(strDitta, ""), If(strTipork, ""), lAnno, If(strSerie, ""), lNumord)
             Return True
         Catch ex As Exception
-            Errore(ex)
+            ErroreErp(ex)
             Return False
         End Try
     End Function
@@ -49,7 +55,7 @@ Partial Public Class CLEXXSOCI
                         If(strDitta, ""), If(strTipork, ""), lAnno, If(strSerie, ""), lNumord, lVers)
             Return True
         Catch ex As Exception
-            Errore(ex)
+            ErroreErp(ex)
             Return False
         End Try
     End Function
@@ -61,7 +67,7 @@ Partial Public Class CLEXXSOCI
             If o Is Nothing Then Return 0
             Return CInt(o)
         Catch ex As Exception
-            Errore(ex)
+            ErroreErp(ex)
             Return 0
         End Try
     End Function
@@ -72,7 +78,7 @@ Partial Public Class CLEXXSOCI
             dtt = Query("WSS", "SELECT qs_numero, qs_opnomeinc, qs_tipobug, qs_descr FROM wssques WHERE qs_numero = @p0", lQuesito)
             Return True
         Catch ex As Exception
-            Errore(ex)
+            ErroreErp(ex)
             Return False
         End Try
     End Function
@@ -92,7 +98,7 @@ Partial Public Class CLEXXSOCI
                         " ORDER BY og.og_progr", oApp.Ditta, lConto, aRuoli, bFlag, oApp.User.Nome)
             Return True
         Catch ex As Exception
-            Errore(ex)
+            ErroreErp(ex)
             Return False
         End Try
     End Function
@@ -137,7 +143,7 @@ Partial Public Class CLEXXSOCI
             dsOrga = ds
             Return True
         Catch ex As Exception
-            Errore(ex)
+            ErroreErp(ex)
             Return False
         End Try
     End Function
@@ -200,7 +206,7 @@ Partial Public Class CLEXXSOCI
             dtt.AcceptChanges()
             Return True
         Catch ex As Exception
-            Errore(ex)
+            ErroreErp(ex)
             Return False
         End Try
     End Function
@@ -214,7 +220,7 @@ Partial Public Class CLEXXSOCI
             dv(nPosition).Row.RejectChanges()
             Return True
         Catch ex As Exception
-            Errore(ex)
+            ErroreErp(ex)
             Return False
         End Try
     End Function
@@ -249,7 +255,7 @@ Partial Public Class CLEXXSOCI
             End Using
             Return True
         Catch ex As Exception
-            Errore(ex)
+            ErroreErp(ex)
             Return False
         End Try
     End Function
@@ -279,7 +285,7 @@ Partial Public Class CLEXXSOCI
                             " FROM operat WHERE opsutipo <> '' ORDER BY opnome")
             Return True
         Catch ex As Exception
-            Errore(ex)
+            ErroreErp(ex)
             Return False
         End Try
     End Function
@@ -327,7 +333,7 @@ Partial Public Class CLEXXSOCI
             End Using
             Return True
         Catch ex As Exception
-            Errore(ex)
+            ErroreErp(ex)
             Return False
         End Try
     End Function

@@ -85,15 +85,16 @@ CREATE TABLE surelnd (
   PRIMARY KEY (srn_relid, codditt)
 );
 
+-- recipients: a relation or list deleted later leaves the post addressed (and so still reserved)
 CREATE TABLE supostar (
   spar_postid integer NOT NULL REFERENCES supostt ON DELETE CASCADE,
-  spar_relid  integer NOT NULL REFERENCES surelaz ON DELETE CASCADE,
+  spar_relid  integer NOT NULL,
   PRIMARY KEY (spar_postid, spar_relid)
 );
 
 CREATE TABLE supostal (
   spa_postid  integer NOT NULL REFERENCES supostt ON DELETE CASCADE,
-  spa_codsuli integer NOT NULL REFERENCES tabsuli ON DELETE CASCADE,
+  spa_codsuli integer NOT NULL,
   PRIMARY KEY (spa_postid, spa_codsuli)
 );
 

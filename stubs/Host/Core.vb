@@ -157,6 +157,32 @@ Namespace SytaVan
                 User.CodGruppo = CInt(If(IsDBNull(dtt.Rows(0)(1)), 0, dtt.Rows(0)(1)))
             End If
             IO.Directory.CreateDirectory(BaseDir)
+            PreparaImmagini()
+        End Sub
+
+        ''' <summary>The host's images that the add-on loads from ChildImageDir.</summary>
+        Private Shared ReadOnly aImmagini() As String = {"mipiace_acceso.png", "mipiace_spento.png", "nonmipiace_acceso.png",
+            "nonmipiace_spento.png", "domanda_acceso.png", "domanda_spento.png", "espandi_riduci_utenti.png",
+            "espandi_riduci_utenti2.png", "espandi_riduci_allegati.png", "espandi_riduci_allegati2.png", "book_icon.png",
+            "add_icon.png", "help.gif", "exit.gif"}
+
+        ''' <summary>
+        ''' Writes each image as a blank placeholder. GDI+ takes "\" literally on this machine, so each is also
+        ''' written under the name that ChildImageDir & "\name" gives.
+        ''' </summary>
+        Private Sub PreparaImmagini()
+            IO.Directory.CreateDirectory(ChildImageDir)
+            Using bmp As New Bitmap(16, 16)
+                For Each strNome As String In aImmagini
+                    For Each strFile As String In {IO.Path.Combine(ChildImageDir, strNome), ChildImageDir & "\" & strNome}
+                        Try
+                            bmp.Save(strFile, Imaging.ImageFormat.Png)
+                        Catch ex As Exception
+                            ' Another process is writing the same placeholder.
+                        End Try
+                    Next
+                Next
+            End Using
         End Sub
 
         ''' <summary>The text in the operator's language: here the Italian text, without its |markers|.</summary>

@@ -68,15 +68,20 @@ Namespace SytaVan
         ''' Logs the error (appended to strErrorLogFile) and, when bMostra, shows it through the application's
         ''' MsgBoxErr. Returns the text of the error.
         ''' </summary>
+        Private ReadOnly oLogLock As New Object
+
         Public Function GestError(ByVal ex As Exception, ByVal oSender As Object, Optional ByVal strInfo As String = "", Optional ByVal strInfoError As String = "", Optional ByVal strErrorLogFile As String = "", Optional ByVal bMostra As Boolean = False) As String
             Dim strMsg As String = If(oSender Is Nothing, "", oSender.GetType.Name & ": ") & ex.Message
             If strInfo <> "" Then strMsg &= vbCrLf & strInfo
             If strInfoError <> "" Then strMsg &= vbCrLf & strInfoError
             If strErrorLogFile <> "" Then
                 IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(IO.Path.GetFullPath(strErrorLogFile)))
-                IO.File.AppendAllText(strErrorLogFile, Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & strMsg & vbCrLf & ex.ToString & vbCrLf)
+                SyncLock oLogLock
+                    IO.File.AppendAllText(strErrorLogFile, Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & strMsg & vbCrLf & ex.ToString & vbCrLf)
+                End SyncLock
             End If
-            If bMostra Then
+            ' An aborted loading thread (a tile disposed while it loads) is logged, not shown.
+            If bMostra AndAlso Not TypeOf ex Is Threading.ThreadAbortException Then
                 Dim oApp As CLE__APP = AppDi(oSender)
                 If oApp IsNot Nothing Then oApp.MsgBoxErr(strMsg)
             End If
@@ -574,6 +579,19 @@ Namespace SytaVan
             oApp = Menu.oApp
             strNomeCampo = NomeCampo
         End Sub
+
+        ''' <summary>
+        ''' The tiles' worker threads Invoke on the tile, also before its window exists: as the host does, the call
+        ''' goes to the nearest container that has a window, so no window is ever made on a worker thread.
+        ''' </summary>
+        Public Shadows Function Invoke(ByVal method As [Delegate], ByVal ParamArray args() As Object) As Object
+            Dim c As Control = Me
+            While c IsNot Nothing AndAlso Not c.IsHandleCreated
+                c = c.Parent
+            End While
+            If c Is Nothing OrElse c Is Me Then Return MyBase.Invoke(method, args)
+            Return c.Invoke(method, args)
+        End Function
 
         Public Function NTSNewFormModal(ByVal strNomeForm As String) As Object
             Return NuovaFormAddOn(strNomeForm)

@@ -49,6 +49,7 @@ Namespace SytaVan
             cmdChiudi.Dock = DockStyle.Bottom
             Controls.Add(txtInfo)
             Controls.Add(cmdChiudi)
+            ActiveControl = cmdChiudi
         End Sub
 
         Private Shared Function Descrivi(ByVal v As Object) As String

@@ -3,6 +3,7 @@
 '   mono Start.exe NAME [key=value ...]
 ' keys: the CLE__CLDP fields (strPar1..5, dPar1..3, bPar1..5, strOpen, strParam), ditta, strCommand, bModal;
 ' for NTSXXCOLL/NTSXXCOLB the record the tile describes: codditt and spd_* (spd_tipo, spd_tipork, spd_anno ...).
+' Tiles load synchronously (bPar5=1) unless bPar5 is given.
 Imports System.Globalization
 Imports System.Reflection
 
@@ -40,7 +41,7 @@ Namespace SytaVan
             Dim strCommand As String = ""
             Dim bModal As Boolean = False
             Dim dttRecord As DataTable = Nothing
-            Dim bListaData As Boolean = False
+            Dim aDati As New List(Of String)
 
             For Each strArg As String In args.Skip(1)
                 Dim i As Integer = strArg.IndexOf("="c)
@@ -50,7 +51,7 @@ Namespace SytaVan
                 Dim f As FieldInfo = GetType(CLE__CLDP).GetField(strChiave, BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
                 If f IsNot Nothing AndAlso f.FieldType IsNot GetType(Object) Then
                     f.SetValue(oParam, Valore(strValore, f.FieldType))
-                    If f.Name = "dPar1" Then bListaData = True
+                    aDati.Add(f.Name)
                 ElseIf strChiave.ToLowerInvariant = "ditta" Then
                     strDitta = strValore
                 ElseIf strChiave.ToLowerInvariant = "strcommand" Then
@@ -66,6 +67,8 @@ Namespace SytaVan
             Next
 
             If strNome.StartsWith("NTSXX") Then
+                ' The host loads its tiles synchronously unless bPar5 says otherwise.
+                If Not aDati.Contains("bPar5") Then oParam.bPar5 = True
                 Select Case strNome
                     Case "NTSXXCOLL", "NTSXXCOLB"
                         If dttRecord IsNot Nothing Then
@@ -75,7 +78,7 @@ Namespace SytaVan
                     Case "NTSXXUSER"
                         If oParam.strPar1 = "" Then oParam.strPar1 = oMenu.App.User.Nome
                     Case "NTSXXLISR"
-                        If Not bListaData Then oParam.dPar1 = -1
+                        If Not aDati.Contains("dPar1") Then oParam.dPar1 = -1
                 End Select
                 Return ApriTile(oMenu, strNome, strDitta, oParam)
             End If
