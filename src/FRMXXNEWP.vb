@@ -148,10 +148,10 @@ Partial Public Class FRMXXNEWP
             Call GctlApplicaDefaultValue(False)
 
             ' With bPar1 set the post is sent without user action, but only if at least one
-            ' recipient was added above. Otherwise bPar5 is set to True before the cancel, so the
-            ' caller can tell nothing was sent.
+            ' recipient was added above (a card in arUser, or a row of the grid layout's USER table).
+            ' Otherwise bPar5 is set to True before the cancel, so the caller can tell nothing was sent.
             If oCallParams.bPar1 Then
-                If ceNewt.arUser.Count > 0 Then
+                If ceNewt.arUser.Count > 0 OrElse ceNewt.dsUser.Tables("USER").Rows.Count > 0 Then
                     Threading.Thread.Sleep(15)
                     Call ceNewt.cmdConferma_Click(Me, Nothing)
                 Else

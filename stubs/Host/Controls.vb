@@ -596,6 +596,16 @@ Namespace SytaVan
 
     Public Class NTSRichTextBox
         Inherits RichTextBox
+
+        ''' <summary>Empty text inserts nothing (Mono's RichTextBox fails on it).</summary>
+        Public Shadows Property SelectedRtf As String
+            Get
+                Return MyBase.SelectedRtf
+            End Get
+            Set(ByVal value As String)
+                If value <> "" Then MyBase.SelectedRtf = value
+            End Set
+        End Property
     End Class
 
     Public Class NTSWebBrowser
