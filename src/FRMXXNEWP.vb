@@ -152,7 +152,12 @@ Partial Public Class FRMXXNEWP
             ' Otherwise bPar5 is set to True before the cancel, so the caller can tell nothing was sent.
             If oCallParams.bPar1 Then
                 If ceNewt.arUser.Count > 0 OrElse ceNewt.dsUser.Tables("USER").Rows.Count > 0 Then
-                    Threading.Thread.Sleep(15)
+                    ' The cards load on their own threads and Invoke on this one: wait for them, pumping.
+                    For Each oTile As Object In ceNewt.arUser.Cast(Of Object).Concat(ceNewt.arFile.Cast(Of Object))
+                        While (TypeOf oTile Is NTSXXUSER OrElse TypeOf oTile Is NTSXXGEST) AndAlso oTile.oIstanza IsNot Nothing AndAlso oTile.oIstanza.IsAlive
+                            Application.DoEvents()
+                        End While
+                    Next
                     Call ceNewt.cmdConferma_Click(Me, Nothing)
                 Else
                     oCallParams.bPar5 = True

@@ -145,6 +145,7 @@ Namespace SytaVan
         Private bInInit As Boolean
         Private bEnabled As Boolean = True
         Private nRowHeight As Integer = 20
+        Private nMinRowHeight As Integer
         Private nRigaFocus As Integer = InvalidRowHandle
         Private oColonnaFocus As GridColumn
         Private oMenu As CLE__MENU
@@ -160,7 +161,6 @@ Namespace SytaVan
         Public Property CustomizationFormBounds As Rectangle
         Public Property GroupFooterShowMode As DevExpress.XtraGrid.Views.Grid.GroupFooterShowMode
         Public Property GroupPanelText As String = ""
-        Public Property MinRowHeight As Integer
         Public Property NTSAllowDelete As Boolean = True
         Public Property NTSAllowInsert As Boolean = True
         Public Property NTSAllowUpdate As Boolean = True
@@ -203,19 +203,38 @@ Namespace SytaVan
             End Set
         End Property
 
+        ''' <summary>The height of the rows: RowHeight, at least MinRowHeight.</summary>
         Public Property RowHeight As Integer
             Get
                 Return nRowHeight
             End Get
             Set(ByVal value As Integer)
                 nRowHeight = value
-                If oGrid Is Nothing OrElse value <= 0 Then Return
-                oGrid.dgv.RowTemplate.Height = Math.Max(value, MinRowHeight)
-                For Each r As DataGridViewRow In oGrid.dgv.Rows
-                    r.Height = oGrid.dgv.RowTemplate.Height
-                Next
+                AltezzaRighe()
             End Set
         End Property
+
+        Public Property MinRowHeight As Integer
+            Get
+                Return nMinRowHeight
+            End Get
+            Set(ByVal value As Integer)
+                nMinRowHeight = value
+                AltezzaRighe()
+            End Set
+        End Property
+
+        ''' <summary>Gives the rows their height, never less than one line of the grid's font: Mono draws a cell's
+        ''' text only when a whole line fits in the cell (its height less 2 pixels and the text's padding).</summary>
+        Private Sub AltezzaRighe()
+            If oGrid Is Nothing OrElse Math.Max(nRowHeight, nMinRowHeight) <= 0 Then Return
+            Dim dgv As DataGridView = oGrid.dgv
+            Dim nTesto As Integer = TextRenderer.MeasureText("Wg", If(dgv.DefaultCellStyle.Font, dgv.Font)).Height + 4
+            dgv.RowTemplate.Height = Math.Max(Math.Max(nRowHeight, nMinRowHeight), nTesto)
+            For Each r As DataGridViewRow In dgv.Rows
+                r.Height = dgv.RowTemplate.Height
+            Next
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
             bInInit = True
@@ -294,9 +313,9 @@ Namespace SytaVan
                 Dim nc As NTSGridColumn = TryCast(gc, NTSGridColumn)
                 Dim col As DataGridViewColumn
                 If nc IsNot Nothing AndAlso nc.strCheckValue IsNot Nothing Then
-                    col = New DataGridViewCheckBoxColumn With {.TrueValue = nc.strCheckValue, .FalseValue = nc.strUnCheckValue, .ThreeState = False}
+                    col = New DataGridViewCheckBoxColumn With {.CellTemplate = New NTSCheckCell, .TrueValue = nc.strCheckValue, .FalseValue = nc.strUnCheckValue, .ThreeState = False}
                 Else
-                    col = New DataGridViewTextBoxColumn
+                    col = New DataGridViewTextBoxColumn With {.CellTemplate = New NTSTextCell}
                     If nc IsNot Nothing AndAlso nc.nMaxLen > 0 Then DirectCast(col, DataGridViewTextBoxColumn).MaxInputLength = nc.nMaxLen
                 End If
                 col.Name = If(gc.Name <> "", gc.Name, gc.FieldName)
@@ -318,7 +337,7 @@ Namespace SytaVan
             dgv.SelectionMode = If(OptionsSelection.EnableAppearanceFocusedRow, DataGridViewSelectionMode.FullRowSelect, DataGridViewSelectionMode.CellSelect)
             dgv.AllowUserToResizeRows = OptionsCustomization.AllowRowSizing
             dgv.StandardTab = Not OptionsNavigation.UseTabKey
-            RowHeight = nRowHeight
+            AltezzaRighe()
             AggiornaModifica()
         End Sub
 
@@ -359,6 +378,50 @@ Namespace SytaVan
             Dim ea As New RowAllowEventArgs(e.RowIndex)
             RaiseEvent NTSBeforeRowUpdate(Me, ea)
             If Not ea.Allow Then e.Cancel = True
+        End Sub
+    End Class
+
+    ''' <summary>The cell of a check column whose values are a pair of strings (TrueValue/FalseValue): shows the value
+    ''' as ticked or not and writes back the string of the state chosen. Mono's own check box cell compares neither
+    ''' with the pair: it draws and toggles Boolean values only, and would write "True"/"False" into the data.</summary>
+    Friend Class NTSCheckCell
+        Inherits DataGridViewCheckBoxCell
+        Protected Overrides Function GetValue(ByVal rowIndex As Integer) As Object
+            Dim v As Object = MyBase.GetValue(rowIndex)
+            If TrueValue Is Nothing OrElse TypeOf v Is Boolean OrElse TypeOf v Is CheckState Then Return v
+            Return NTSCStr(v) = NTSCStr(TrueValue)
+        End Function
+        Protected Overrides Function SetValue(ByVal rowIndex As Integer, ByVal value As Object) As Boolean
+            If TrueValue IsNot Nothing AndAlso (TypeOf value Is Boolean OrElse TypeOf value Is CheckState) Then
+                value = If(value.Equals(True) OrElse value.Equals(CheckState.Checked), TrueValue, FalseValue)
+            End If
+            Return MyBase.SetValue(rowIndex, value)
+        End Function
+    End Class
+
+    ''' <summary>The cell of a text column: a column that does not wrap shows its text on one line (Mono's own text cell
+    ''' wraps whenever the row is tall enough, whatever the cell style's WrapMode).</summary>
+    Friend Class NTSTextCell
+        Inherits DataGridViewTextBoxCell
+        Protected Overrides Sub Paint(ByVal graphics As Graphics, ByVal clipBounds As Rectangle, ByVal cellBounds As Rectangle, ByVal rowIndex As Integer,
+                                      ByVal cellState As DataGridViewElementStates, ByVal value As Object, ByVal formattedValue As Object, ByVal errorText As String,
+                                      ByVal cellStyle As DataGridViewCellStyle, ByVal advancedBorderStyle As DataGridViewAdvancedBorderStyle, ByVal paintParts As DataGridViewPaintParts)
+            Dim bTesto As Boolean = (paintParts And DataGridViewPaintParts.ContentForeground) <> 0
+            If cellStyle.WrapMode = DataGridViewTriState.True OrElse IsInEditMode OrElse Not bTesto Then
+                MyBase.Paint(graphics, clipBounds, cellBounds, rowIndex, cellState, value, formattedValue, errorText, cellStyle, advancedBorderStyle, paintParts)
+                Return
+            End If
+            MyBase.Paint(graphics, clipBounds, cellBounds, rowIndex, cellState, value, formattedValue, errorText, cellStyle, advancedBorderStyle, paintParts And Not DataGridViewPaintParts.ContentForeground)
+            Dim nFlags As TextFormatFlags = TextFormatFlags.SingleLine Or TextFormatFlags.EndEllipsis Or TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPrefix
+            Select Case cellStyle.Alignment
+                Case DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.BottomRight
+                    nFlags = nFlags Or TextFormatFlags.Right
+                Case DataGridViewContentAlignment.TopCenter, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.BottomCenter
+                    nFlags = nFlags Or TextFormatFlags.HorizontalCenter
+            End Select
+            Dim bSel As Boolean = (cellState And DataGridViewElementStates.Selected) <> 0
+            TextRenderer.DrawText(graphics, NTSCStr(formattedValue), cellStyle.Font, New Rectangle(cellBounds.X, cellBounds.Y, cellBounds.Width - 2, cellBounds.Height - 2),
+                                  If(bSel, cellStyle.SelectionForeColor, cellStyle.ForeColor), nFlags)
         End Sub
     End Class
 

@@ -30,11 +30,11 @@ Public Class UserTests
         Assert.Equal(3, f.dttUtenti.Rows.Count)
         f.edCerca.Text = "ross" : Pump(100)
         Assert.Equal({"MARIO.ROSSI"}, f.dttUtenti.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("opNome"))))
-        f.edCerca.Text = "" : f.cbLista.SelectedValue = 2 : Pump(100)
+        f.edCerca.Text = "" : f.cbLista.SelectedIndex = f.cbLista.FindStringExact("Clienti") : Pump(100)
         Assert.Equal({"ANNA.VERDI"}, f.dttUtenti.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("opNome"))))
-        f.cbLista.SelectedValue = -1 : Pump(100)
+        f.cbLista.SelectedIndex = f.cbLista.FindStringExact("Nessuna lista") : Pump(100)
         Assert.Equal({"LUCA.BIANCHI"}, f.dttUtenti.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("opNome"))))
-        f.cbLista.SelectedValue = 0 : Pump(100)
+        f.cbLista.SelectedIndex = f.cbLista.FindStringExact("Tutte") : Pump(100)
         f.cmdSelUser.PerformClick() : f.cmdAdd.PerformClick()
         f.cmdAdd.PerformClick()
         Assert.Equal(3, f.dttSel.Rows.Count)
@@ -205,7 +205,7 @@ Public Class UserTests
                                   Return DialogResult.OK
                               End Function
         Environment.SetEnvironmentVariable("SYTAVAN_BIS", "1")
-        Dim c As FRMXXCOMS = DirectCast(Apri("FRMXXCOMS", "dPar1=1"), FRMXXCOMS)
+        Dim c As FRMXXCOMS = Assert.IsType(Of FRMXXCOMS)(Apri("FRMXXCOMS", "dPar1=1"))
         c.cmdNotifiche.PerformClick() : Pump(100)
         Dim d As DataTable = Query("SELECT sn_coperat, sn_notifycomm || sn_notifylike || sn_notifymod AS v FROM supostn WHERE sn_postid = 1 AND sn_notifycomm || sn_notifylike || sn_notifymod <> 'PPP' ORDER BY 1")
         Assert.Equal({strDecimo & "=PPN", strPrimo & "=SPP"}.OrderBy(Function(s) s), d.Rows.Cast(Of DataRow).Select(Function(r) r(0) & "=" & r(1)).OrderBy(Function(s) s))
