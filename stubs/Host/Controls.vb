@@ -285,8 +285,14 @@ Namespace SytaVan
 
         Private Sub ApplicaValore()
             If strValorePendente Is Nothing OrElse MyBase.DataSource Is Nothing OrElse ValueMember = "" Then Return
-            MyBase.SelectedValue = strValorePendente
-            If SelectedIndex >= 0 Then strValorePendente = Nothing
+            ' The value is text: it matches an item whose value reads the same, whatever its type.
+            For i As Integer = 0 To Items.Count - 1
+                If Convert.ToString(FilterItemOnProperty(Items(i), ValueMember)) = strValorePendente Then
+                    SelectedIndex = i
+                    strValorePendente = Nothing
+                    Return
+                End If
+            Next
         End Sub
 
         Protected Overrides Sub OnSelectedValueChanged(ByVal e As EventArgs)

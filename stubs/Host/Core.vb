@@ -34,7 +34,7 @@ Namespace SytaVan
             Return conn
         End Function
 
-        Private Function NewCommand(ByVal conn As NpgsqlConnection, ByVal strSql As String, ByVal aParams() As Object) As NpgsqlCommand
+        Public Function NewCommand(ByVal conn As NpgsqlConnection, ByVal strSql As String, ByVal aParams() As Object) As NpgsqlCommand
             Dim cmd As New NpgsqlCommand(strSql, conn)
             For i As Integer = 0 To aParams.Length - 1
                 cmd.Parameters.AddWithValue("p" & i, If(aParams(i), DBNull.Value))

@@ -192,7 +192,7 @@ Namespace SytaVan
             End Set
         End Property
 
-        ''' <summary>Whether the rows can be edited (with OptionsBehavior.Editable and NTSAllowUpdate).</summary>
+        ''' <summary>Whether the cells can be edited: the forms enable the view while an editable column has focus.</summary>
         Public Property Enabled As Boolean
             Get
                 Return bEnabled
@@ -344,7 +344,7 @@ Namespace SytaVan
         ''' <summary>Which columns can be edited, and whether rows can be added or deleted.</summary>
         Friend Sub AggiornaModifica()
             If oGrid Is Nothing Then Return
-            Dim bModifica As Boolean = bEnabled AndAlso OptionsBehavior.Editable AndAlso NTSAllowUpdate
+            Dim bModifica As Boolean = bEnabled
             For Each gc As GridColumn In Columns
                 If gc.dgvCol Is Nothing Then Continue For
                 Dim nc As NTSGridColumn = TryCast(gc, NTSGridColumn)

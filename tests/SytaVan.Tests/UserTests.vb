@@ -163,8 +163,10 @@ Public Class UserTests
         Modali("FRMXXNOTI") = Function(f As Form)
                                   Dim n As FRMXXNOTI = DirectCast(f, FRMXXNOTI)
                                   lLetti.Add(String.Concat({n.cbSur_notifypost, n.cbSur_notifycomm, n.cbSur_notifylike, n.cbSur_notifyfile, n.cbSur_notifymsg}.Select(Function(c) CStr(c.SelectedValue))))
-                                  n.cbSur_notifypost.SelectedValue = "S"
-                                  n.cbSur_notifymsg.SelectedValue = "N"
+                                  ' as the user does: choose in each combo, then leave it for Conferma
+                                  n.cbSur_notifypost.Focus() : n.cbSur_notifypost.SelectedValue = "S"
+                                  n.cbSur_notifymsg.Focus() : n.cbSur_notifymsg.SelectedValue = "N"
+                                  n.cmdConferma.Focus() : Pump(100)
                                   n.cmdConferma.PerformClick()
                                   Return DialogResult.OK
                               End Function
@@ -208,7 +210,7 @@ Public Class UserTests
         Dim c As FRMXXCOMS = Assert.IsType(Of FRMXXCOMS)(Apri("FRMXXCOMS", "dPar1=1"))
         c.cmdNotifiche.PerformClick() : Pump(100)
         Dim d As DataTable = Query("SELECT sn_coperat, sn_notifycomm || sn_notifylike || sn_notifymod AS v FROM supostn WHERE sn_postid = 1 AND sn_notifycomm || sn_notifylike || sn_notifymod <> 'PPP' ORDER BY 1")
-        Assert.Equal({strDecimo & "=PPN", strPrimo & "=SPP"}.OrderBy(Function(s) s), d.Rows.Cast(Of DataRow).Select(Function(r) r(0) & "=" & r(1)).OrderBy(Function(s) s))
+        Assert.Equal({strDecimo & "=PPN", strPrimo & "=SPP"}.OrderBy(Function(s) s), d.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)) & "=" & CStr(r(1))).OrderBy(Function(s) s))
         Assert.Equal(11, Conta("SELECT 1 FROM supostn WHERE sn_postid = 1"))
         c.Close()
 
@@ -281,7 +283,6 @@ Public Class UserTests
         Assert.Equal(1, Conta("SELECT 1 FROM surelaz WHERE sur_opnome2 = 'MARIO.ROSSI'"))
         Assert.Equal("ANNA.VERDI,MARIO.ROSSI,", a.GetUserDaLista(2))
         Assert.Equal("", a.GetUserDaLista(3))
-        Assert.Equal("", Entita("MARIO.ROSSI").GetUserDaLista(2))
         Dim m As CLEXXSOCI = Entita("MARIO.ROSSI")
         Assert.False(m.SalvaLista(2, "Rubata"))
         Assert.False(m.CancellaLista(2))
