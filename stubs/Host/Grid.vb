@@ -18,6 +18,8 @@ Namespace SytaVan
 
         Friend ReadOnly dgv As New DataGridView
         Private oDataSource As Object
+        Private oBs As BindingSource
+        Private bSync As Boolean
         Private oMainView As BaseView
         Public ReadOnly Property ViewCollection As New List(Of BaseView)
         Public ReadOnly Property EmbeddedNavigator As New NTSGridNavigator
@@ -27,18 +29,69 @@ Namespace SytaVan
             dgv.AutoGenerateColumns = False
             dgv.MultiSelect = False
             Controls.Add(dgv)
+            AddHandler dgv.CurrentCellChanged, AddressOf dgv_CurrentCellChanged
         End Sub
 
+        ''' <summary>A BindingSource is not given to the DataGridView: Mono's grid, bound to a BindingSource whose
+        ''' DataSource is replaced, repositions on the BindingSource's old position (announced before the reset) and
+        ''' throws. The grid shows the BindingSource's list, is bound again when that list changes, and the focused
+        ''' row and the BindingSource's Position follow each other.</summary>
         Public Property DataSource As Object
             Get
                 Return oDataSource
             End Get
             Set(ByVal value As Object)
+                If oBs IsNot Nothing Then
+                    RemoveHandler oBs.ListChanged, AddressOf bs_ListChanged
+                    RemoveHandler oBs.PositionChanged, AddressOf bs_PositionChanged
+                End If
                 oDataSource = value
-                Dim ds As DataSet = TryCast(value, DataSet)
-                dgv.DataSource = If(ds IsNot Nothing AndAlso ds.Tables.Count > 0, ds.Tables(0), value)
+                oBs = TryCast(value, BindingSource)
+                If oBs IsNot Nothing Then
+                    AddHandler oBs.ListChanged, AddressOf bs_ListChanged
+                    AddHandler oBs.PositionChanged, AddressOf bs_PositionChanged
+                End If
+                Collega()
             End Set
         End Property
+
+        Private Sub Collega()
+            Dim ds As DataSet = TryCast(oDataSource, DataSet)
+            Dim oLista As Object = If(oBs IsNot Nothing, oBs.List, If(ds IsNot Nothing AndAlso ds.Tables.Count > 0, ds.Tables(0), oDataSource))
+            If dgv.DataSource IsNot oLista Then dgv.DataSource = oLista
+            bs_PositionChanged(oBs, EventArgs.Empty)
+        End Sub
+
+        Private Sub bs_ListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
+            If e.ListChangedType = ListChangedType.Reset OrElse e.ListChangedType >= ListChangedType.PropertyDescriptorAdded Then Collega()
+        End Sub
+
+        Private Sub bs_PositionChanged(ByVal sender As Object, ByVal e As EventArgs)
+            If bSync OrElse oBs Is Nothing OrElse oBs.Position < 0 Then Return
+            If dgv.CurrentCell Is Nothing OrElse dgv.CurrentCell.RowIndex <> oBs.Position Then FocusRiga(oBs.Position)
+        End Sub
+
+        Private Sub dgv_CurrentCellChanged(ByVal sender As Object, ByVal e As EventArgs)
+            If bSync OrElse oBs Is Nothing OrElse dgv.CurrentCell Is Nothing OrElse dgv.CurrentCell.RowIndex >= oBs.Count Then Return
+            bSync = True
+            Try
+                oBs.Position = dgv.CurrentCell.RowIndex
+            Finally
+                bSync = False
+            End Try
+        End Sub
+
+        ''' <summary>Focuses row nRiga, in the focused column or else the first visible one.</summary>
+        Friend Sub FocusRiga(ByVal nRiga As Integer)
+            If nRiga < 0 OrElse nRiga >= dgv.Rows.Count Then Return
+            Dim nCol As Integer = If(dgv.CurrentCell IsNot Nothing, dgv.CurrentCell.ColumnIndex, -1)
+            If nCol < 0 OrElse Not dgv.Columns(nCol).Visible Then
+                Dim cPrima As DataGridViewColumn = dgv.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
+                If cPrima Is Nothing Then Return
+                nCol = cPrima.Index
+            End If
+            dgv.CurrentCell = dgv.Rows(nRiga).Cells(nCol)
+        End Sub
 
         Public Property MainView As BaseView
             Get
@@ -161,8 +214,26 @@ Namespace SytaVan
         Public Property CustomizationFormBounds As Rectangle
         Public Property GroupFooterShowMode As DevExpress.XtraGrid.Views.Grid.GroupFooterShowMode
         Public Property GroupPanelText As String = ""
-        Public Property NTSAllowDelete As Boolean = True
-        Public Property NTSAllowInsert As Boolean = True
+        Private bAllowDelete As Boolean = True
+        Private bAllowInsert As Boolean = True
+        Public Property NTSAllowDelete As Boolean
+            Get
+                Return bAllowDelete
+            End Get
+            Set(ByVal value As Boolean)
+                bAllowDelete = value
+                AggiornaModifica()
+            End Set
+        End Property
+        Public Property NTSAllowInsert As Boolean
+            Get
+                Return bAllowInsert
+            End Get
+            Set(ByVal value As Boolean)
+                bAllowInsert = value
+                AggiornaModifica()
+            End Set
+        End Property
         Public Property NTSAllowUpdate As Boolean = True
         Public Property NTSMenuContext As Object
 
@@ -256,14 +327,7 @@ Namespace SytaVan
                 Return oGrid.dgv.CurrentCell.RowIndex
             End Get
             Set(ByVal value As Integer)
-                If oGrid Is Nothing OrElse value < 0 OrElse value >= oGrid.dgv.Rows.Count Then Return
-                Dim nCol As Integer = If(oGrid.dgv.CurrentCell IsNot Nothing, oGrid.dgv.CurrentCell.ColumnIndex, -1)
-                If nCol < 0 OrElse Not oGrid.dgv.Columns(nCol).Visible Then
-                    Dim cPrima As DataGridViewColumn = oGrid.dgv.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
-                    If cPrima Is Nothing Then Return
-                    nCol = cPrima.Index
-                End If
-                oGrid.dgv.CurrentCell = oGrid.dgv.Rows(value).Cells(nCol)
+                If oGrid IsNot Nothing Then oGrid.FocusRiga(value)
             End Set
         End Property
 
@@ -288,11 +352,12 @@ Namespace SytaVan
                 If oMenu.App.MsgBoxInfoYesNo_DefNo("Cancellare la riga corrente?") <> DialogResult.Yes Then Return False
             End If
             drDeleted = dr
-            If bs IsNot Nothing AndAlso bs.Current IsNot Nothing Then
-                bs.RemoveCurrent()
-            Else
-                dr.Delete()
+            ' Focus leaves the last row before it goes, so that Mono's grid does not land on (and add) its new row.
+            Dim nRiga As Integer = oGrid.dgv.CurrentCell.RowIndex
+            If nRiga = oGrid.dgv.Rows.Count - If(oGrid.dgv.AllowUserToAddRows, 2, 1) Then
+                If nRiga > 0 Then oGrid.FocusRiga(nRiga - 1) Else oGrid.dgv.CurrentCell = Nothing
             End If
+            dr.Delete()
             Return True
         End Function
 
@@ -366,7 +431,8 @@ Namespace SytaVan
                 nRigaFocus = nRiga
                 RaiseEvent NTSFocusedRowChanged(Me, New FocusedRowChangedEventArgs(nPrima, nRiga))
             End If
-            If oCol IsNot oColonnaFocus Then
+            ' Losing the focus altogether (an emptied or rebound grid) focuses no new column: no event.
+            If oCol IsNot oColonnaFocus AndAlso oCol IsNot Nothing Then
                 Dim oPrima As GridColumn = oColonnaFocus
                 oColonnaFocus = oCol
                 RaiseEvent NTSFocusedColumnChanged(Me, New FocusedColumnChangedEventArgs(oPrima, oCol))
