@@ -686,6 +686,7 @@ Namespace SytaVan
         End Property
 
         Public Function ShowDialog() As DialogResult
+            If FRM__CHIL.FileDialogHook IsNot Nothing Then Return FRM__CHIL.FileDialogHook(dlg)
             Return dlg.ShowDialog()
         End Function
 
@@ -751,6 +752,7 @@ Namespace SytaVan
         End Property
 
         Public Function ShowDialog() As DialogResult
+            If FRM__CHIL.FileDialogHook IsNot Nothing Then Return FRM__CHIL.FileDialogHook(dlg)
             Return dlg.ShowDialog()
         End Function
 

@@ -345,6 +345,8 @@ Namespace SytaVan
 
         ''' <summary>Test seam: when set, answers every modal dialog (ShowDialog, zooms, modal children) instead of showing it.</summary>
         Public Shared ModalHook As Func(Of Form, DialogResult)
+        ''' <summary>Test seam: when set, answers the file dialogs (it may set their FileName) instead of showing them.</summary>
+        Public Shared FileDialogHook As Func(Of FileDialog, DialogResult)
 
         ''' <summary>Longest document series (tm_serie).</summary>
         Public Const SerieMaxLen As Integer = 3

@@ -1,4 +1,5 @@
--- Sample rows of the host's tables, so that the stand-in host has a company, operators and records.
+-- Sample rows: the stand-in host's company, operators and records, and a few lists, relations and
+-- conversations of admin.
 INSERT INTO tabanaz VALUES ('PROVA', 'Azienda di prova S.r.l.'), ('SECONDA', 'Seconda S.p.A.');
 INSERT INTO operat (opnome, opdescont, opdescont2, opsutipo, opgruppo, opemail) VALUES
   ('admin', 'Amministratore', '', 'I', 0, 'admin@localhost'),

@@ -339,6 +339,19 @@ Public Class PostTests
         oFile.tlbApri_ItemClick(Nothing, Nothing)
         Assert.Contains("manca.txt", String.Join("|", Messaggi))
         Messaggi.Clear()
+        ' "Salva in locale" copies the stored file where the save dialog says.
+        Dim strStored As String = IO.Path.Combine(New CLE__MENU().getSocialFilesDir(), "X1", "manca.txt")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strStored))
+        IO.File.WriteAllText(strStored, "contenuto")
+        Dim strCopia As String = IO.Path.Combine(IO.Path.GetTempPath(), "copia_" & Guid.NewGuid.ToString("N") & ".txt")
+        FRM__CHIL.FileDialogHook = Function(d)
+                                       d.FileName = strCopia
+                                       Return DialogResult.OK
+                                   End Function
+        oFile.tlbSalva_ItemClick(Nothing, Nothing)
+        FRM__CHIL.FileDialogHook = Nothing
+        Assert.Equal("contenuto", IO.File.ReadAllText(strCopia))
+        IO.File.Delete(strCopia)
         oFile.tlbRimuovi_ItemClick(Nothing, Nothing) : Pump()
         Assert.Equal(0L, Scalare("SELECT count(*) FROM supostd"))
         Assert.True(Ultagg() > dt)

@@ -40,6 +40,7 @@ Public MustInherit Class Prova
         Next
         CLE__APP.MsgHook = Nothing
         FRM__CHIL.ModalHook = Nothing
+        FRM__CHIL.FileDialogHook = Nothing
     End Sub
 
     Private Shared Function LogLength() As Long
