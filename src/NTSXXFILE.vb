@@ -248,7 +248,7 @@ Partial Public Class NTSXXFILE
         Dim oBitmap As Bitmap = Nothing
         Try
             If IsImage(strFile) = True Then
-                oBitmap = New Bitmap(oMenu.getSocialFilesDir() & strFileAndID)
+                oBitmap = New Bitmap((oMenu.getSocialFilesDir() & strFileAndID).Replace("\", IO.Path.DirectorySeparatorChar))
 
                 ' Landscape images are scaled to width 56 and portrait or square ones to height
                 ' 60, keeping the aspect ratio. Example: 800×600 becomes 56×42, and 600×800

@@ -221,7 +221,7 @@ Partial Public Class NTSXXUSER
       'Recupera eventuali immagini dell'utente
       If Not NTSCStr(dsUser.Tables("OPERAT").Rows(0).Item("opSuImage")).Trim = "" Then
         If System.IO.File.Exists(oMenu.getImagesDir & "\" & NTSCStr(dsUser.Tables("OPERAT").Rows(0).Item("opSuImage"))) Then
-          img = System.Drawing.Image.FromFile(oMenu.getImagesDir & "\" & NTSCStr(dsUser.Tables("OPERAT").Rows(0).Item("opSuImage")))
+          img = System.Drawing.Image.FromFile(IO.Path.Combine(oMenu.getImagesDir, NTSCStr(dsUser.Tables("OPERAT").Rows(0).Item("opSuImage"))))
         End If
       End If
 

@@ -81,20 +81,39 @@ Public Class ErpTests
         End Try
     End Sub
 
-    ''' <summary>Job 1 (composer, cards): a document from FRMXXSELD and an account from the zoom become the new post's links.</summary>
+    ''' <summary>Job 1 (composer, cards): a document from FRMXXSELD, an account from the zoom and, with AbilitaAllegatoWSS,
+    ''' a WSS question become the new post's links; the post card's Allegati menu links an account and a document to it.</summary>
     <Fact>
     Public Sub LinksRecordsFromTheComposer()
-        Dim n As NTSXXNEWT = DirectCast(Apri("FRMXXNEWP"), FRMXXNEWP).ceNewt
-        n.cmdAggDocu.PerformClick() : Pump(100)
-        Seld("A", "1") : n.tlbDocumenti.PerformClick() : Pump(100)
-        Zoom("ZOOMANAGRAC", "an_conto", 10010002) : n.tlbClienti.PerformClick() : Pump(300)
-        Dim aTile As String() = TrovaTutti(Of NTSXXGEST)(n).Select(Function(g) g.lbLinea1.Text & " " & g.lbLinea2.Text).ToArray
-        Assert.Equal(2, aTile.Length)
-        Assert.Contains("Cliente Alfa", aTile(0)) : Assert.Contains("Cliente Beta", aTile(1))
-        n.edMessaggio.Text = "Con allegati"
-        n.cmdConferma.PerformClick() : Pump(300)
-        Assert.Equal({"D:A:2026:1:0:0::0", "C::0:0:0:10010002::0"}, Links(CInt(Query("SELECT max(spt_postid) FROM supostt").Rows(0)(0))))
-        NessunErrore()
+        Environment.SetEnvironmentVariable("SYTAVAN_AbilitaAllegatoWSS", "1")
+        Try
+            Dim n As NTSXXNEWT = DirectCast(Apri("FRMXXNEWP"), FRMXXNEWP).ceNewt
+            n.cmdAggDocu.PerformClick() : Pump(100)
+            Seld("A", "1") : n.tlbDocumenti.PerformClick() : Pump(100)
+            Zoom("ZOOMANAGRAC", "an_conto", 10010002) : n.tlbClienti.PerformClick() : Pump(300)
+            Assert.True(n.tlbWss.Visible)
+            CLE__APP.InputHook = Function(p, d) "100"
+            n.tlbWss.PerformClick() : Pump(300)
+            Dim aTile As String() = TrovaTutti(Of NTSXXGEST)(n).Select(Function(g) g.lbLinea1.Text & " " & g.lbLinea2.Text).ToArray
+            Assert.Equal(3, aTile.Length)
+            Assert.Contains("Cliente Alfa", aTile(0)) : Assert.Contains("Cliente Beta", aTile(1)) : Assert.Contains("100", aTile(2))
+            n.edMessaggio.Text = "Con allegati"
+            n.cmdConferma.PerformClick() : Pump(300)
+            Dim lPost As Integer = CInt(Query("SELECT max(spt_postid) FROM supostt").Rows(0)(0))
+            Assert.Equal({"D:A:2026:1:0:0::0", "C::0:0:0:10010002::0", "S::0:0:0:0::100"}, Links(lPost))
+
+            Dim m As NTSXXMESS = Trova(Of NTSXXMESS)(Apri("NTSXXMESS", "dPar1=" & lPost))
+            Assert.Equal(3, m.arFile.Count)
+            m.cmdAggDocu.PerformClick() : Pump(100)
+            Zoom("ZOOMANAGRAC", "an_conto", 20010001) : m.tlbClienti.PerformClick() : Pump(100)
+            Seld("B", "5") : m.tlbDocumenti.PerformClick() : Pump(300)
+            Assert.Equal({"D:A:2026:1:0:0::0", "C::0:0:0:10010002::0", "S::0:0:0:0::100", "C::0:0:0:20010001::0", "D:B:2026:5:0:0::0"}, Links(lPost))
+            Assert.Equal(5, m.arFile.Count)
+            NessunErrore()
+        Finally
+            Environment.SetEnvironmentVariable("SYTAVAN_AbilitaAllegatoWSS", Nothing)
+            CLE__APP.InputHook = Nothing
+        End Try
     End Sub
 
     ''' <summary>Job 2: a linked record opens its host form with the "APRI;..." command the tile builds.</summary>
@@ -208,7 +227,7 @@ Public Class ErpTests
     End Sub
 
     ''' <summary>Job 6: an article tile with an image opens the preview under the tile without taking the focus;
-    ''' an article whose image file is missing opens none.</summary>
+    ''' an article whose image file is missing opens none; a file tile of an attached image shows its thumbnail and the preview.</summary>
     <Fact>
     Public Sub ArticleImagePreview()
         Dim strDir As String = New CLE__MENU().getImagesDir
@@ -230,6 +249,19 @@ Public Class ErpTests
         Dim g2 As NTSXXGEST = Trova(Of NTSXXGEST)(Apri("NTSXXGEST", "strPar1=A", "strPar2=PROVA", "strPar3=ART002"))
         g2.NTSXXGEST_MouseHover(g2, EventArgs.Empty) : Pump(200)
         Assert.False(g2.frmImag.Visible)
+
+        ' a file tile of an attached image: a left click opens the preview centred under the tile
+        Dim strSocial As String = New CLE__MENU().getSocialFilesDir() & "IMG1"
+        IO.Directory.CreateDirectory(strSocial)
+        IO.File.Copy(IO.Path.Combine(strDir, "art1.png"), IO.Path.Combine(strSocial, "foto.png"), True)
+        Dim t As NTSXXFILE = Trova(Of NTSXXFILE)(Apri("NTSXXFILE", "strPar1=foto.png", "strPar2=IMG1"))
+        t.NTSXXFILE_MouseDown(t, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)) : Pump(200)
+        Assert.True(t.frmImag.Visible)
+        Assert.Equal(New Drawing.Size(302, 152), t.frmImag.Size)
+        Dim pt As Drawing.Point = t.PointToScreen(New Drawing.Point(t.Width \ 2, t.Height))
+        Assert.Equal(pt.Y, t.frmImag.Top)
+        Assert.InRange(t.frmImag.Left + 151 - pt.X, -1, 1)
+        Assert.NotNull(t.imgFile.Image)
         NessunErrore()
     End Sub
 

@@ -65,9 +65,14 @@ Public Class UserTests
     <InlineData(True)>
     Public Sub UserCardAndItsMenu(ByVal bBis As Boolean)
         If bBis Then Environment.SetEnvironmentVariable("SYTAVAN_BIS", "1")
+        Using bmp As New Drawing.Bitmap(8, 8)
+            bmp.Save(IO.Path.Combine(New CLE__MENU().getImagesDir, "ospite.png"), Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Query("UPDATE operat SET opsuimage = 'ospite.png' WHERE opnome = 'OSPITE'")
         Dim u As NTSXXUSER = Trova(Of NTSXXUSER)(Apri("NTSXXUSER", "strPar1=OSPITE"))
         Assert.Equal("Ospite", u.lbNome.Text)
         Assert.Equal("Azienda di prova S.r.l.", u.lbAzienda.Text)
+        Assert.NotNull(u.imgUser.Image)
         Menu(u)
         Assert.True(u.tlbCreaRelazione.Visible)
         Assert.False(u.tlbCancella.Visible)
@@ -228,6 +233,21 @@ Public Class UserTests
         m.cmdNotifiche.PerformClick() : Pump(100)
         Assert.Equal("S", strMostrato)
         Assert.Equal(2, Conta("SELECT 1 FROM supostn WHERE sn_postid = 1 AND sn_notifycomm || sn_notifylike || sn_notifymod <> 'PPP'"))
+
+        ' from the composer (cards): a recipient and the author, confirmed before Pubblica, stored with the new post
+        Modali("FRMXXNOTP") = Function(f As Form)
+                                  Dim n As FRMXXNOTP = DirectCast(f, FRMXXNOTP)
+                                  Dim i As Integer = n.dttNotifiche.Rows.Cast(Of DataRow).ToList.FindIndex(Function(r) CStr(r("sn_coperat")) = "MARIO.ROSSI")
+                                  CType(n.pnAll.Controls("cbPiace" & (i + 1)), NTSComboBox).SelectedValue = "S"
+                                  n.cmdConferma.PerformClick()
+                                  Return DialogResult.OK
+                              End Function
+        Dim ce As NTSXXNEWT = DirectCast(Apri("FRMXXNEWP"), FRMXXNEWP).ceNewt
+        ce.edMessaggio.Text = "Con notifiche"
+        Assert.True(ce.AggiungiUtente("MARIO.ROSSI")) : Pump(100)
+        ce.cmdNotifiche.PerformClick() : Pump(100)
+        ce.cmdConferma.PerformClick() : Pump(300)
+        Assert.Equal({"MARIO.ROSSI=PSP", "admin=PPP"}, Query("SELECT sn_coperat || '=' || sn_notifycomm || sn_notifylike || sn_notifymod FROM supostn WHERE sn_postid = 2").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).OrderBy(Function(s) s, StringComparer.Ordinal))
         NessunErrore()
     End Sub
 
