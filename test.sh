@@ -17,13 +17,27 @@ bash stubs/db/setup.sh
 dotnet build tests/SytaVan.Tests -nologo -v q -clp:ErrorsOnly
 export MONO_IOMAP=all
 out=$(mktemp)
-set +e
-xvfb-run -a -s "-screen 0 1280x1024x24" mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe \
-  tests/SytaVan.Tests/bin/Debug/net48/SytaVan.Tests.dll -parallel none -noshadow 2>&1 | tee "$out"
-rc=${PIPESTATUS[0]}
-set -e
+# The runner goes in its own session, so that a Mono that hangs or crashes in its shutdown, after the
+# summary, can be stopped; the summary decides.
+setsid xvfb-run -a -s "-screen 0 1280x1024x24" mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe \
+  tests/SytaVan.Tests/bin/Debug/net48/SytaVan.Tests.dll -parallel none -noshadow >"$out" 2>&1 &
+pid=$!
+for i in $(seq 1 2400); do
+  kill -0 $pid 2>/dev/null || break
+  if grep -q "Total: [0-9]*, Errors" "$out"; then
+    for j in $(seq 1 30); do kill -0 $pid 2>/dev/null || break; sleep 1; done
+    kill -0 $pid 2>/dev/null && kill -- -$pid 2>/dev/null || true
+    break
+  fi
+  sleep 1
+done
+kill -0 $pid 2>/dev/null && kill -- -$pid 2>/dev/null || true
+wait $pid 2>/dev/null || true
+cat "$out"
 # The plain closing line: N passed, N failed
-sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$out" | tail -1 |
-  awk '{ print ($1-$2-$3-$4) " passed, " ($2+$3) " failed, " $4 " skipped" }'
+summary=$(sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$out" | tail -1)
 rm -f "$out"
-exit $rc
+[ -n "$summary" ] || { echo "0 passed, 1 failed (the test runner gave no summary)"; exit 1; }
+set -- $summary
+echo "$(($1 - $2 - $3 - $4)) passed, $(($2 + $3)) failed, $4 skipped"
+[ "$1" -gt 0 ] && [ $(($2 + $3)) -eq 0 ]
