@@ -76,13 +76,27 @@ Public MustInherit Class Prova
         Return Path.Combine(If(d Is Nothing, Environment.GetEnvironmentVariable("SYTAVAN_ROOT"), d.FullName), strRelativo)
     End Function
 
+    ''' <summary>Runs the message loop for ms, then on while a tile is still loading on its thread (15 s at most).</summary>
     Public Shared Sub Pump(Optional ByVal ms As Integer = 400)
         Dim t As Date = Now.AddMilliseconds(ms)
-        While Now < t
+        Dim tMax As Date = Now.AddSeconds(15)
+        While Now < t OrElse (Now < tMax AndAlso InCaricamento())
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         End While
     End Sub
+
+    ''' <summary>Whether a tile of an open form is still loading on its own thread (its oIstanza).</summary>
+    Private Shared Function InCaricamento() As Boolean
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            For Each c As Control In TrovaTutti(Of Control)(f)
+                Dim fi As Reflection.FieldInfo = c.GetType.GetField("oIstanza")
+                Dim th As Threading.Thread = If(fi Is Nothing, Nothing, TryCast(fi.GetValue(c), Threading.Thread))
+                If th IsNot Nothing AndAlso th.IsAlive Then Return True
+            Next
+        Next
+        Return False
+    End Function
 
     Public Shared Function Query(ByVal strSql As String, ByVal ParamArray aParams() As Object) As DataTable
         Return HostDb.Query(strSql, aParams)
