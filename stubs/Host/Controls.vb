@@ -630,11 +630,15 @@ Namespace SytaVan
         Inherits FontDialog
     End Class
 
-    ''' <summary>The host's file choice dialog (a wrapper: the WinForms dialog cannot be inherited).</summary>
-    Public Class NTSOpenFileDialog
+    ''' <summary>The host's file dialogs: wrappers, since the WinForms dialogs cannot be inherited.</summary>
+    Public MustInherit Class NTSFileDialog
         Inherits Component
-        Private ReadOnly dlg As New OpenFileDialog
+        Protected ReadOnly dlg As FileDialog
         Public Property oMenu As CLE__MENU
+
+        Protected Sub New(ByVal oDialog As FileDialog)
+            dlg = oDialog
+        End Sub
 
         Public Property FileName As String
             Get
@@ -644,6 +648,34 @@ Namespace SytaVan
                 dlg.FileName = value
             End Set
         End Property
+        Public Property CheckFileExists As Boolean
+            Get
+                Return dlg.CheckFileExists
+            End Get
+            Set(ByVal value As Boolean)
+                dlg.CheckFileExists = value
+            End Set
+        End Property
+
+        Public Function ShowDialog() As DialogResult
+            If FRM__CHIL.FileDialogHook IsNot Nothing Then Return FRM__CHIL.FileDialogHook(dlg)
+            Return dlg.ShowDialog()
+        End Function
+
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then dlg.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
+    End Class
+
+    ''' <summary>The host's file choice dialog.</summary>
+    Public Class NTSOpenFileDialog
+        Inherits NTSFileDialog
+
+        Public Sub New()
+            MyBase.New(New OpenFileDialog)
+        End Sub
+
         Public Property InitialDirectory As String
             Get
                 Return dlg.InitialDirectory
@@ -660,14 +692,6 @@ Namespace SytaVan
                 dlg.Title = value
             End Set
         End Property
-        Public Property CheckFileExists As Boolean
-            Get
-                Return dlg.CheckFileExists
-            End Get
-            Set(ByVal value As Boolean)
-                dlg.CheckFileExists = value
-            End Set
-        End Property
         Public Property ShowHelp As Boolean
             Get
                 Return dlg.ShowHelp
@@ -678,38 +702,22 @@ Namespace SytaVan
         End Property
         Public Property ShowReadOnly As Boolean
             Get
-                Return dlg.ShowReadOnly
+                Return DirectCast(dlg, OpenFileDialog).ShowReadOnly
             End Get
             Set(ByVal value As Boolean)
-                dlg.ShowReadOnly = value
+                DirectCast(dlg, OpenFileDialog).ShowReadOnly = value
             End Set
         End Property
-
-        Public Function ShowDialog() As DialogResult
-            If FRM__CHIL.FileDialogHook IsNot Nothing Then Return FRM__CHIL.FileDialogHook(dlg)
-            Return dlg.ShowDialog()
-        End Function
-
-        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-            If disposing Then dlg.Dispose()
-            MyBase.Dispose(disposing)
-        End Sub
     End Class
 
-    ''' <summary>The host's file save dialog (a wrapper: the WinForms dialog cannot be inherited).</summary>
+    ''' <summary>The host's file save dialog.</summary>
     Public Class NTSSaveFileDialog
-        Inherits Component
-        Private ReadOnly dlg As New SaveFileDialog
-        Public Property oMenu As CLE__MENU
+        Inherits NTSFileDialog
 
-        Public Property FileName As String
-            Get
-                Return dlg.FileName
-            End Get
-            Set(ByVal value As String)
-                dlg.FileName = value
-            End Set
-        End Property
+        Public Sub New()
+            MyBase.New(New SaveFileDialog)
+        End Sub
+
         Public Property DefaultExt As String
             Get
                 Return dlg.DefaultExt
@@ -726,14 +734,6 @@ Namespace SytaVan
                 dlg.AddExtension = value
             End Set
         End Property
-        Public Property CheckFileExists As Boolean
-            Get
-                Return dlg.CheckFileExists
-            End Get
-            Set(ByVal value As Boolean)
-                dlg.CheckFileExists = value
-            End Set
-        End Property
         Public Property CheckPathExists As Boolean
             Get
                 Return dlg.CheckPathExists
@@ -744,22 +744,12 @@ Namespace SytaVan
         End Property
         Public Property OverwritePrompt As Boolean
             Get
-                Return dlg.OverwritePrompt
+                Return DirectCast(dlg, SaveFileDialog).OverwritePrompt
             End Get
             Set(ByVal value As Boolean)
-                dlg.OverwritePrompt = value
+                DirectCast(dlg, SaveFileDialog).OverwritePrompt = value
             End Set
         End Property
-
-        Public Function ShowDialog() As DialogResult
-            If FRM__CHIL.FileDialogHook IsNot Nothing Then Return FRM__CHIL.FileDialogHook(dlg)
-            Return dlg.ShowDialog()
-        End Function
-
-        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-            If disposing Then dlg.Dispose()
-            MyBase.Dispose(disposing)
-        End Sub
     End Class
 
 End Namespace
