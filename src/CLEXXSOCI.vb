@@ -15,7 +15,6 @@ Public Class CLEXXSOCI
     Public bRemoting As Boolean
     Public strRemoteServer As String = ""
     Public strRemotePort As String = ""
-    Public strConnectionString As String = ""
 
 #Region " Init "
 
@@ -27,7 +26,6 @@ Public Class CLEXXSOCI
             bRemoting = bRemote
             strRemoteServer = strRemServer
             strRemotePort = strRemPort
-            strConnectionString = HostSettings.ConnectionString
             Using conn As NpgsqlConnection = OpenDb()
             End Using
             Return True
@@ -48,9 +46,7 @@ Public Class CLEXXSOCI
 
     ''' <summary>Opens a new connection: one per call, so that tiles on worker threads share none.</summary>
     Protected Function OpenDb() As NpgsqlConnection
-        Dim conn As New NpgsqlConnection(strConnectionString)
-        conn.Open()
-        Return conn
+        Return HostDb.OpenConnection()
     End Function
 
     ''' <summary>Runs a query (values as @p0, @p1 ...) into a table named strTable, with "" and 0 for NULL.</summary>
@@ -1422,8 +1418,9 @@ Public Class CLEXXSOCI
                     End If
                     If bCommenti Then
                         ' The posts that lose comments get a new change stamp, so open cards reload.
-                        ExecOn(conn, "UPDATE supostt SET spt_ultagg = greatest(clock_timestamp()::timestamp, spt_ultagg + interval '1 second')" &
-                               " WHERE spt_postid IN (SELECT spc_postid FROM supostco WHERE spc_opnome = ANY(@p0))", aPar)
+                        For Each dtr As DataRow In QueryOn(conn, "POST", "SELECT DISTINCT spc_postid FROM supostco WHERE spc_opnome = ANY(@p0)", aPar).Rows
+                            SegnaModificaPost(conn, CInt(dtr("spc_postid")))
+                        Next
                         ExecOn(conn, "DELETE FROM supostlk l USING supostco c WHERE l.spk_postid = c.spc_postid AND l.spk_riga = c.spc_riga" &
                                " AND l.spk_riga <> 0 AND c.spc_opnome = ANY(@p0)", aPar)
                         ExecOn(conn, "DELETE FROM supostco WHERE spc_opnome = ANY(@p0)", aPar)
