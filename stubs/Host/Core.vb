@@ -170,7 +170,13 @@ Namespace SytaVan
         ''' Writes each image as a blank placeholder. GDI+ takes "\" literally on this machine, so each is also
         ''' written under the name that ChildImageDir & "\name" gives.
         ''' </summary>
+        Private Shared ReadOnly lstCartellePronte As New HashSet(Of String)
+
         Private Sub PreparaImmagini()
+            ' Once a process for each folder: every application object of the process shares them.
+            SyncLock lstCartellePronte
+                If Not lstCartellePronte.Add(ChildImageDir) Then Return
+            End SyncLock
             IO.Directory.CreateDirectory(ChildImageDir)
             Using bmp As New Bitmap(16, 16)
                 For Each strNome As String In aImmagini
