@@ -1190,7 +1190,8 @@ Public Class CLEXXSOCI
     End Function
 
     ''' <summary>
-    ''' The social operators (og_coperat) of account lConto's people in the current company.
+    ''' The social operators (og_coperat) of account lConto's people in the current company that the current
+    ''' user has a relation with (a recipient is stored as that relation).
     ''' strFiltro: role codes (og_codruaz) separated by "," ";" or "|" to keep, all when empty.
     ''' bFlag: True leaves out the current user.
     ''' </summary>
@@ -1201,6 +1202,7 @@ Public Class CLEXXSOCI
                         " FROM organig og JOIN operat o ON o.opnome = og.og_coperat" &
                         " WHERE og.codditt = @p0 AND og.og_conto = @p1 AND o.opsutipo <> ''" &
                         " AND (cardinality(@p2) = 0 OR og.og_codruaz = ANY(@p2)) AND NOT (@p3 AND og.og_coperat = @p4)" &
+                        " AND EXISTS (SELECT 1 FROM surelaz r WHERE r.sur_opnome1 = @p4 AND r.sur_opnome2 = og.og_coperat AND r.sur_opnome2 <> r.sur_opnome1)" &
                         " ORDER BY og.og_progr", oApp.Ditta, lConto, aRuoli, bFlag, oApp.User.Nome)
             Return True
         Catch ex As Exception
@@ -1409,6 +1411,9 @@ Public Class CLEXXSOCI
             ' The array is one parameter (@p0), not the parameter list.
             Dim aPar As Object() = New Object() {aUser}
             Using conn As NpgsqlConnection = OpenDb()
+                ' The files of the posts that go are removed after the commit, as CancellaPost does.
+                Dim dttFile As DataTable = QueryOn(conn, "FILE", "SELECT d.spd_idfile, d.spd_path FROM supostd d JOIN supostt t ON t.spt_postid = d.spd_postid" &
+                                                   " WHERE @p1 AND d.spd_tipo = 'F' AND t.spt_opnome = ANY(@p0)", aUser, bPost)
                 Using tr As NpgsqlTransaction = conn.BeginTransaction()
                     If bRelazioni Then
                         ExecOn(conn, "DELETE FROM surelaz WHERE sur_opnome1 = ANY(@p0) OR sur_opnome2 = ANY(@p0)", aPar)
@@ -1437,6 +1442,9 @@ Public Class CLEXXSOCI
                     End If
                     tr.Commit()
                 End Using
+                For Each dtr As DataRow In dttFile.Rows
+                    CancellaFileFisico(conn, CartellaFileSocial(), CStr(dtr("spd_idfile")), CStr(dtr("spd_path")))
+                Next
             End Using
             Return True
         Catch ex As Exception

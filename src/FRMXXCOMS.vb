@@ -452,8 +452,8 @@ Partial Public Class FRMXXCOMS
 
                 Select Case Cp.strPar1
                     Case "F" ' Path file 
-                        ' For F, strPar2 is the stored path, not spd_idfile.
-                        IS_ShowFileOnSbc(Cp.strPar2)
+                        ' For F, strPar2 is the file name and strPar3 its spd_idfile folder.
+                        IS_ShowFileOnSbc(oMenu.getSocialFilesDir() & Cp.strPar3 & "\" & Cp.strPar2)
 
                     Case "D" ' Documento
                         ' Example: tipork T, anno 24, serie A, numdoc 57 give

@@ -427,7 +427,7 @@ Partial Public Class FRMXXFILT
                 Case "3"
                     pnDocu.Visible = False
                     pnArtClie.Visible = True
-                    pnFiltriAllegato.Visible = True
+                    pnFiltriAllegato.Visible = False
                     edXx_clie.Visible = True
                     edXx_codart.Visible = False
                     lbClieArt.Text = oApp.Tr(Me, 129969492401178605, "Cliente\Fornitore")
@@ -436,7 +436,7 @@ Partial Public Class FRMXXFILT
                 Case "4"
                     pnDocu.Visible = False
                     pnArtClie.Visible = True
-                    pnFiltriAllegato.Visible = True
+                    pnFiltriAllegato.Visible = False
                     edXx_clie.Visible = False
                     edXx_codart.Visible = True
                     lbClieArt.Text = oApp.Tr(Me, 129969492409772685, "Articolo")

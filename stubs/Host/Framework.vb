@@ -347,6 +347,8 @@ Namespace SytaVan
         Public Shared ModalHook As Func(Of Form, DialogResult)
         ''' <summary>Test seam: when set, answers the file dialogs (it may set their FileName) instead of showing them.</summary>
         Public Shared FileDialogHook As Func(Of FileDialog, DialogResult)
+        ''' <summary>Test seam: when set, receives the file (and arguments) to open on the user's machine instead of opening it.</summary>
+        Public Shared ProcessHook As Action(Of String, String)
 
         ''' <summary>Longest document series (tm_serie).</summary>
         Public Const SerieMaxLen As Integer = 3
@@ -462,8 +464,14 @@ Namespace SytaVan
             Return NuovaFormAddOn(strNomeForm)
         End Function
 
+        ''' <summary>Opens strFile on the user's machine; when that fails, the error names the file.</summary>
         Public Sub NTSProcessStart(ByVal strFile As String, ByVal strArgomenti As String)
-            Process.Start(New ProcessStartInfo(strFile, strArgomenti) With {.UseShellExecute = True})
+            If ProcessHook IsNot Nothing Then ProcessHook(strFile, strArgomenti) : Return
+            Try
+                Process.Start(New ProcessStartInfo(strFile, strArgomenti) With {.UseShellExecute = True})
+            Catch ex As ComponentModel.Win32Exception
+                Throw New ComponentModel.Win32Exception(ex.NativeErrorCode, ex.Message & ": " & strFile)
+            End Try
         End Sub
 
         ''' <summary>Runs strProgramma on strDocumento on the user's machine, or opens strDocumento with its own program.</summary>

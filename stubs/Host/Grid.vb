@@ -30,6 +30,16 @@ Namespace SytaVan
             dgv.MultiSelect = False
             Controls.Add(dgv)
             AddHandler dgv.CurrentCellChanged, AddressOf dgv_CurrentCellChanged
+            AddHandler dgv.CellContentClick, AddressOf Spunta
+            AddHandler dgv.KeyUp, Sub(s As Object, k As KeyEventArgs) If k.KeyCode = Keys.Space Then Spunta(s, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>A tick (click or space) reaches the bound row as soon as it is made, as in the host's grid: Mono's
+        ''' check cell only keeps it in the cell until the row is left.</summary>
+        Private Sub Spunta(ByVal sender As Object, ByVal e As EventArgs)
+            If Not TypeOf dgv.CurrentCell Is DataGridViewCheckBoxCell OrElse Not dgv.IsCurrentCellInEditMode Then Return
+            dgv.EndEdit()
+            If TypeOf dgv.CurrentRow.DataBoundItem Is DataRowView Then DirectCast(dgv.CurrentRow.DataBoundItem, DataRowView).EndEdit()
         End Sub
 
         ''' <summary>A BindingSource is not given to the DataGridView: Mono's grid, bound to a BindingSource whose

@@ -1,8 +1,9 @@
-' Stand-in for the ERP host's menu: opens one SytaVan child form (or places one tile on a host form) by name,
+' Stand-in for the ERP host's menu: opens SytaVan child forms (or places tiles on host forms) by name,
 ' through the same CLE__MENU.RunChild that the add-on uses. Not the real host; see README.md.
-'   mono Start.exe NAME [key=value ...]
+'   mono Start.exe NAME [key=value ...] [+ NAME [key=value ...] ...]
 ' keys: the CLE__CLDP fields (strPar1..5, dPar1..3, bPar1..5, strOpen, strParam), ditta, strCommand, bModal;
-' for NTSXXCOLL/NTSXXCOLB the record the tile describes: codditt and spd_* (spd_tipo, spd_tipork, spd_anno ...).
+' for NTSXXCOLL/NTSXXCOLB the record the tile describes: codditt and spd_* (spd_tipo, spd_tipork, spd_anno ...);
+' for FRMXXNEWP the document it is called from: conto, tipork, anno, serie, numero (td_vers).
 ' Tiles load synchronously (bPar5=1) unless bPar5 is given.
 Imports System.Globalization
 Imports System.Reflection
@@ -17,12 +18,37 @@ Namespace SytaVan
                 Console.Error.WriteLine("Uso: Start.exe NOME [chiave=valore ...]")
                 Return 2
             End If
+            Italiano()
             Application.EnableVisualStyles()
-            Dim frm As Form = Apri(args)
-            If frm Is Nothing Then Return 1
-            If Not frm.IsDisposed Then Application.Run(frm)
+            ' Several names, each with its parameters, separated by "+": side by side in one process, as on the host's
+            ' screen (drag and drop between them); the program ends when the last window closes.
+            Dim oMenu As New CLE__MENU
+            Dim oContesto As New ApplicationContext
+            Dim nAperte As Integer = 0, nLeft As Integer = 0
+            For Each strGruppo As String In String.Join(vbLf, args).Split(New String() {vbLf & "+" & vbLf}, StringSplitOptions.None)
+                Dim frm As Form = Apri(oMenu, strGruppo.Split(ChrW(10)))
+                If frm Is Nothing OrElse frm.IsDisposed Then Continue For
+                frm.Location = New Point(nLeft, 0)
+                nLeft = frm.Right
+                nAperte += 1
+                AddHandler frm.FormClosed, Sub()
+                                               nAperte -= 1
+                                               If nAperte = 0 Then oContesto.ExitThread()
+                                           End Sub
+            Next
+            If nAperte = 0 Then Return 1
+            Application.Run(oContesto)
             Return 0
         End Function
+
+        ''' <summary>The host runs in Italian: dates and numbers read and parse one way, whatever the machine's language.</summary>
+        Public Sub Italiano()
+            Dim it As CultureInfo = CultureInfo.GetCultureInfo("it-IT")
+            CultureInfo.DefaultThreadCurrentCulture = it
+            CultureInfo.DefaultThreadCurrentUICulture = it
+            Threading.Thread.CurrentThread.CurrentCulture = it
+            Threading.Thread.CurrentThread.CurrentUICulture = it
+        End Sub
 
         ''' <summary>Builds the menu, then opens NAME with its parameters (args as on the command line): the opened form.</summary>
         Public Function Apri(ByVal ParamArray args() As String) As Form
@@ -61,6 +87,11 @@ Namespace SytaVan
                 ElseIf strChiave.ToLowerInvariant.StartsWith("spd_") OrElse strChiave.ToLowerInvariant = "codditt" Then
                     If dttRecord Is Nothing Then dttRecord = NuovoRecord()
                     dttRecord.Rows(0)(strChiave.ToLowerInvariant) = strValore
+                ElseIf {"conto", "tipork", "anno", "serie", "numero", "td_vers"}.Contains(strChiave.ToLowerInvariant) Then
+                    ' The document row that the host's document forms hand FRMXXNEWP in ctlPar1.
+                    If oParam.ctlPar1 Is Nothing Then oParam.ctlPar1 = New DataTable("DOCUMENTO").Rows.Add()
+                    DirectCast(oParam.ctlPar1, DataRow).Table.Columns.Add(strChiave.ToLowerInvariant)
+                    DirectCast(oParam.ctlPar1, DataRow)(strChiave.ToLowerInvariant) = strValore
                 Else
                     Throw New ArgumentException("Parametro sconosciuto: " & strChiave)
                 End If

@@ -70,7 +70,7 @@ Public Class ErpTests
             Assert.Equal(6, aTile.Length)
             Assert.Contains("Fornitore Gamma", aTile(0))
             Assert.Contains("ART002", aTile(1))
-            Assert.Contains("Cliente Alfa", aTile(2)) : Assert.Contains("1", aTile(2))
+            Assert.Contains("Cliente Alfa", aTile(2)) : Assert.Contains("1.220,00", aTile(2))
             Assert.Contains("7", aTile(3))
             Assert.Contains("12", aTile(4))
             Assert.Contains("100", aTile(5))
@@ -185,6 +185,20 @@ Public Class ErpTests
         Assert.Equal({"D:A:2026:1:0:0::0"}, Links(lPost))
         Assert.Equal({"ANNA.VERDI"}, Query("SELECT r.sur_opnome2 FROM supostar a JOIN surelaz r ON r.sur_relid = a.spar_relid WHERE a.spar_postid = @p0", lPost).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
         NessunErrore()
+
+        ' MARIO.ROSSI has no relation with ANNA.VERDI: she is no recipient, and automatic sending (bPar1) cancels, telling so in bPar5.
+        Environment.SetEnvironmentVariable("SYTAVAN_OPERATOR", "MARIO.ROSSI")
+        f = DirectCast(New CLE__MENU().RunChild("SytaVan", "FRMXXNEWP", "", "PROVA", "", "BNXXSOCI", New CLE__CLDP With {.ctlPar1 = dtt.Rows(0)}, "", False, True), FRMXXNEWP)
+        Pump(800)
+        f.ceNewt.edMessaggio.Text = "Documento"
+        f.ceNewt.cmdConferma.PerformClick() : Pump(300)
+        Assert.Equal(0, Query("SELECT 1 FROM supostar WHERE spar_postid = @p0", lPost + 1).Rows.Count)
+        Dim oParam As New CLE__CLDP With {.ctlPar1 = dtt.Rows(0), .bPar1 = True}
+        Call New CLE__MENU().RunChild("SytaVan", "FRMXXNEWP", "", "PROVA", "", "BNXXSOCI", oParam, "", False, True)
+        Pump(800)
+        Assert.True(oParam.bPar5)
+        Assert.Equal(lPost + 1, CInt(Query("SELECT max(spt_postid) FROM supostt").Rows(0)(0)))
+        Assert.Equal("", String.Join(" | ", Messaggi)) ' (the cards' loading threads, stopped by the cancel, are logged)
     End Sub
 
     ''' <summary>Job 5: F5 in the filter: documents through the zoom, orders through FRMXXSEOR, offers through FRMXXSEOF.</summary>
@@ -322,7 +336,13 @@ Public Class ErpTests
         Query("INSERT INTO supostlk VALUES (2, 1, 'admin', 'S'), (2, 2, 'admin', 'S'), (2, 0, 'MARIO.ROSSI', 'S')")
         Dim f As FRMXXCANC = DirectCast(Apri("FRMXXCANC"), FRMXXCANC)
         Assert.Equal({"ANNA.VERDI", "LUCA.BIANCHI", "MARIO.ROSSI", "OSPITE", "admin"}, f.dttUser.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("xx_user"))).OrderBy(Function(s) s, StringComparer.Ordinal))
-        f.dttUser.Select("xx_user = 'MARIO.ROSSI'")(0)("xx_sel") = "S"
+        Query("INSERT INTO supostd (spd_postid, spd_riga, spd_tipo, spd_path, spd_idfile) VALUES (1, 1, 'F', 'a.txt', 'P1'), (2, 1, 'F', 'b.txt', 'P2')")
+        Dim strFiles As String = New CLE__MENU().getSocialFilesDir()
+        For Each strFile As String In {"P1/a.txt", "P2/b.txt"}
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFiles & strFile))
+            IO.File.WriteAllText(strFiles & strFile, "x")
+        Next
+        ClicCella(f.grUser, f.dttUser.Rows.IndexOf(f.dttUser.Select("xx_user = 'MARIO.ROSSI'")(0)), "xx_sel")
         f.ckRelazioni.Checked = True : f.ckPost.Checked = True : f.ckCommenti.Checked = True
         Risposta = DialogResult.No
         f.cmdAvvia.PerformClick() : Pump(100)
@@ -331,6 +351,8 @@ Public Class ErpTests
         f.cmdAvvia.PerformClick() : Pump(100)
         Assert.Equal({"ANNA.VERDI", "LUCA.BIANCHI"}, Query("SELECT sur_opnome2 FROM surelaz ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
         Assert.Equal({2}, Query("SELECT spt_postid FROM supostt").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))))
+        Assert.False(IO.Directory.Exists(strFiles & "P1"))
+        Assert.True(IO.File.Exists(strFiles & "P2/b.txt"))
         Assert.Equal({"2/2"}, Query("SELECT spc_postid || '/' || spc_riga FROM supostco").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
         Assert.Equal({"0", "2"}, Query("SELECT spk_riga::text FROM supostlk ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
         ' admin's post to the deleted relation stays private (its recipient row is kept); messages were not chosen.

@@ -74,6 +74,7 @@ Public Class PostTests
         Query("INSERT INTO supostar VALUES (6, 3)")
         Query("INSERT INTO supostd (spd_postid, spd_riga, spd_tipo, spd_path) VALUES (7, 1, 'W', 'http://example.com/')")
         Query("INSERT INTO supostlk VALUES (7, 0, 'LUCA.BIANCHI', 'S')")
+        Query("UPDATE supostt SET spt_dtorpost = '2026-11-20 10:00' WHERE spt_postid = 1")
         Dim frm As Form = Apri("FRMXXVIMP")
         Dim oWall As NTSXXVISP = Trova(Of NTSXXVISP)(frm)
         Dim l As List(Of NTSXXMESS) = Carte(frm)
@@ -87,6 +88,13 @@ Public Class PostTests
         Assert.NotEqual(l(1).lbVisibile.Text, l(2).lbVisibile.Text)
         oWall.cmdMostraAltreNotizie_Click(Nothing, Nothing) : Pump()
         Assert.Equal({7, 6, 5, 4, 3, 2, 1}, Carte(frm).Select(Function(m) m.lPostId))
+        Assert.Equal("20.11.2026", Carte(frm).Last.lbDataCreazione.Text)
+        ' the mouse wheel turned past the end of the feed stops there
+        Assert.True(oWall.vScrollNotizie.Visible)
+        For i As Integer = 1 To 100
+            oWall.FRMXXVISP_MouseWheel(oWall, New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120))
+        Next
+        Assert.Equal(oWall.vScrollNotizie.Maximum, oWall.vScrollNotizie.Value)
         NessunErrore()
     End Sub
 
@@ -130,12 +138,18 @@ Public Class PostTests
                               End Function
         Modali("FRMXXFILT") = Function(f)
                                   Dim flt As FRMXXFILT = DirectCast(f, FRMXXFILT)
+                                  flt.cbXx_allegati.SelectedValue = "3" : Pump(100)
+                                  Assert.True(Raggiungibile(flt.edXx_clie))
+                                  flt.cbXx_allegati.SelectedValue = "4" : Pump(100)
+                                  Assert.True(Raggiungibile(flt.edXx_codart))
+                                  flt.edXx_dataa.Text = "30/12/2098"
                                   flt.cbXx_allegati.SelectedValue = "R" : Pump(100)
                                   flt.edXx_anno.Text = "2026"
                                   flt.edXx_num.Focus() : Pump(100)
                                   flt.FRMXXPERM_Keydown(flt, New KeyEventArgs(Keys.F5))
                                   Assert.Equal("7", flt.edXx_num.Text.Trim)
                                   flt.ValidateChildren() ' as leaving each field does
+                                  Assert.Equal(#12/30/2098#, flt.dttFiltri.Rows(0)("xx_dataa"))
                                   flt.cmdConferma.PerformClick()
                                   Return DialogResult.OK
                               End Function
@@ -241,6 +255,7 @@ Public Class PostTests
     <Fact>
     Public Sub PostWithAllItsComments()
         Post(1, "MARIO.ROSSI", "Discussione")
+        Query("INSERT INTO supostd (spd_postid, spd_riga, spd_tipo, spd_path, spd_idfile) VALUES (1, 1, 'F', 'nota.txt', 'N1')")
         For r As Integer = 1 To 5
             Commento(1, r, "LUCA.BIANCHI", "Risposta " & r)
         Next
@@ -252,15 +267,18 @@ Public Class PostTests
 
         Environment.SetEnvironmentVariable("SYTAVAN_BIS", "1")
         Dim oWall As NTSXXVISP = Trova(Of NTSXXVISP)(Apri("FRMXXVIMP"))
-        Dim lPost As Integer = -1, nComm As Integer = -1
+        Dim lPost As Integer = -1, nComm As Integer = -1, strAperto As String = ""
+        FRM__CHIL.ProcessHook = Sub(strFile, strArg) strAperto = strFile
         Modali("FRMXXCOMS") = Function(f)
                                   lPost = DirectCast(f, FRMXXCOMS).lPostId
                                   nComm = DirectCast(f, FRMXXCOMS).dttComm.Rows.Count
+                                  DirectCast(f, FRMXXCOMS).cmdApriFile.PerformClick() ' the stored file, under its id
                                   Return DialogResult.OK
                               End Function
         oWall.cmdApri_Click(Nothing, Nothing) : Pump()
         Assert.Equal(1, lPost)
         Assert.Equal(6, nComm) ' the post and its 5 comments
+        Assert.Equal(New CLE__MENU().getSocialFilesDir() & "N1\nota.txt", strAperto)
         NessunErrore()
     End Sub
 

@@ -16,6 +16,7 @@ Public MustInherit Class Prova
     Private ReadOnly lLogIniziale As Long
 
     Protected Sub New()
+        Avvio.Italiano()
         Environment.SetEnvironmentVariable("SYTAVAN_OPERATOR", Nothing)
         Environment.SetEnvironmentVariable("SYTAVAN_BIS", Nothing)
         Reset()
@@ -41,6 +42,7 @@ Public MustInherit Class Prova
         CLE__APP.MsgHook = Nothing
         FRM__CHIL.ModalHook = Nothing
         FRM__CHIL.FileDialogHook = Nothing
+        FRM__CHIL.ProcessHook = Nothing
     End Sub
 
     Private Shared Function LogLength() As Long
@@ -111,6 +113,27 @@ Public MustInherit Class Prova
         Next
         Return Nothing
     End Function
+
+    ''' <summary>Whether the user reaches c at its centre: c is shown and no other control lies on top of it.</summary>
+    Public Shared Function Raggiungibile(ByVal c As Control) As Boolean
+        Dim p As Drawing.Point = c.PointToScreen(New Drawing.Point(c.Width \ 2, c.Height \ 2))
+        Dim x As Control = c.FindForm
+        While x IsNot Nothing AndAlso x IsNot c
+            x = x.GetChildAtPoint(x.PointToClient(p), GetChildAtPointSkip.Invisible)
+        End While
+        Return x Is c
+    End Function
+
+    ''' <summary>Clicks a grid's cell with the mouse, as the user does (row nRiga, column strColonna).</summary>
+    Public Shared Sub ClicCella(ByVal grid As Control, ByVal nRiga As Integer, ByVal strColonna As String)
+        Dim dgv As DataGridView = Trova(Of DataGridView)(grid)
+        Dim r As Drawing.Rectangle = dgv.GetCellDisplayRectangle(dgv.Columns(strColonna).Index, nRiga, False)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        For Each strEvento As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(DataGridView).GetMethod(strEvento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {e})
+        Next
+        Pump(50)
+    End Sub
 
     ''' <summary>Every control of type T inside c.</summary>
     Public Shared Function TrovaTutti(Of T As Control)(ByVal c As Control) As List(Of T)

@@ -30,6 +30,9 @@ Public Class UserTests
         Assert.Equal(3, f.dttUtenti.Rows.Count)
         f.edCerca.Text = "ross" : Pump(100)
         Assert.Equal({"MARIO.ROSSI"}, f.dttUtenti.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("opNome"))))
+        ' the tick made with the mouse counts at once
+        ClicCella(f.grUser, 0, "xx_selrel") : f.cmdAdd.PerformClick()
+        Assert.Equal({"MARIO.ROSSI"}, f.dttSel.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("opNome"))))
         f.edCerca.Text = "" : f.cbLista.SelectedIndex = f.cbLista.FindStringExact("Clienti") : Pump(100)
         Assert.Equal({"ANNA.VERDI"}, f.dttUtenti.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("opNome"))))
         f.cbLista.SelectedIndex = f.cbLista.FindStringExact("Nessuna lista") : Pump(100)
@@ -201,6 +204,7 @@ Public Class UserTests
                                   Assert.Equal(11, n.dttNotifiche.Rows.Count)
                                   Assert.Equal("Pagina 1 di 2", n.lbPage.Text)
                                   Assert.True(n.pnAll.Controls("ceUser9").Visible)
+                                  Assert.True(Raggiungibile(n.pnAll.Controls("cbComm1")) AndAlso Raggiungibile(n.cmdConferma))
                                   strPrimo = CStr(n.dttNotifiche.Rows(0)("sn_coperat"))
                                   strDecimo = CStr(n.dttNotifiche.Rows(9)("sn_coperat"))
                                   CType(n.pnAll.Controls("cbComm1"), NTSComboBox).SelectedValue = "S"
