@@ -25,8 +25,11 @@ Namespace SytaVan
             Dim oMenu As New CLE__MENU
             Dim oContesto As New ApplicationContext
             Dim nAperte As Integer = 0, nLeft As Integer = 0
-            For Each strGruppo As String In String.Join(vbLf, args).Split(New String() {vbLf & "+" & vbLf}, StringSplitOptions.None)
-                Dim frm As Form = Apri(oMenu, strGruppo.Split(ChrW(10)))
+            Dim aGruppo As New List(Of String)
+            For Each strArg As String In args.Concat({"+"})
+                If strArg <> "+" Then aGruppo.Add(strArg) : Continue For
+                Dim frm As Form = Apri(oMenu, aGruppo.ToArray)
+                aGruppo.Clear()
                 If frm Is Nothing OrElse frm.IsDisposed Then Continue For
                 frm.Location = New Point(nLeft, 0)
                 nLeft = frm.Right
