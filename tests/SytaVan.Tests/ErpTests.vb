@@ -244,6 +244,7 @@ Public Class ErpTests
     ''' an article whose image file is missing opens none; a file tile of an attached image shows its thumbnail and the preview.</summary>
     <Fact>
     Public Sub ArticleImagePreview()
+        ' the tiles stand away from the screen's edges, which would move the preview
         Dim strDir As String = New CLE__MENU().getImagesDir
         Using b As New Drawing.Bitmap(800, 400)
             b.Save(IO.Path.Combine(strDir, "art1.png"), Drawing.Imaging.ImageFormat.Png)
@@ -251,7 +252,7 @@ Public Class ErpTests
         Query("UPDATE artico SET ar_gif2 = 'art1.png' WHERE ar_codart = 'ART001'")
         Query("UPDATE artico SET ar_gif2 = 'manca.png' WHERE ar_codart = 'ART002'")
         Dim g As NTSXXGEST = Trova(Of NTSXXGEST)(Apri("NTSXXGEST", "strPar1=A", "strPar2=PROVA", "strPar3=ART001"))
-        g.FindForm.Activate() : Pump(100)
+        g.FindForm.Location = New Drawing.Point(400, 200) : g.FindForm.Activate() : Pump(100)
         g.NTSXXGEST_MouseHover(g, EventArgs.Empty) : Pump(200)
         Dim im As BNXXIMAG = g.frmImag
         Assert.True(im.Visible)
@@ -269,6 +270,7 @@ Public Class ErpTests
         IO.Directory.CreateDirectory(strSocial)
         IO.File.Copy(IO.Path.Combine(strDir, "art1.png"), IO.Path.Combine(strSocial, "foto.png"), True)
         Dim t As NTSXXFILE = Trova(Of NTSXXFILE)(Apri("NTSXXFILE", "strPar1=foto.png", "strPar2=IMG1"))
+        t.FindForm.Location = New Drawing.Point(400, 200) : Pump(100)
         t.NTSXXFILE_MouseDown(t, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)) : Pump(200)
         Assert.True(t.frmImag.Visible)
         Assert.Equal(New Drawing.Size(302, 152), t.frmImag.Size)
