@@ -403,11 +403,12 @@ Partial Public Class FRMXXCOMS
 
     Public Overridable Function TestoDaRTFaSemplice(ByVal strTestoRTF As String) As String
         Try
-            Dim txtRTF As New RichTextBox
-            ' The RTF is loaded into a new RichTextBox and its plain Text is returned. Errors
-            ' return "".
-            txtRTF.SelectedRtf = NTSCStr(strTestoRTF)
-            Return txtRTF.Text
+            Using txtRTF As New RichTextBox
+                ' The RTF is loaded into a new RichTextBox and its plain Text is returned. Errors
+                ' return "".
+                txtRTF.SelectedRtf = NTSCStr(strTestoRTF)
+                Return txtRTF.Text
+            End Using
         Catch ex As Exception
             Call GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
             Return ""
@@ -645,7 +646,7 @@ Partial Public Class FRMXXCOMS
     End Sub
 
     Public Overridable Sub cmdPermessi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPermessi.Click
-        Dim cForm As FRMXXPERM
+        Dim cForm As FRMXXPERM = Nothing
         Dim cParam As New CLE__CLDP
 
         Try
@@ -675,6 +676,11 @@ Partial Public Class FRMXXCOMS
 
         Catch ex As Exception
             Call GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        Finally
+            If Not cForm Is Nothing Then
+                cForm.Dispose()
+            End If
+            cForm = Nothing
         End Try
 
         Exit Sub
@@ -768,7 +774,7 @@ Partial Public Class FRMXXCOMS
     End Sub
 
     Public Overridable Sub tlbWeb_Click(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbWeb.ItemClick
-        Dim cForm As FRMXXWEBP
+        Dim cForm As FRMXXWEBP = Nothing
         Try
 
             cForm = CType(NTSNewFormModal("FRMXXWEBP"), FRMXXWEBP)
@@ -792,6 +798,11 @@ Partial Public Class FRMXXCOMS
 
         Catch ex As Exception
             Call GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        Finally
+            If Not cForm Is Nothing Then
+                cForm.Dispose()
+            End If
+            cForm = Nothing
         End Try
 
     End Sub
@@ -830,6 +841,11 @@ Partial Public Class FRMXXCOMS
 
         Catch ex As Exception
             Call GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        Finally
+            If Not cForm Is Nothing Then
+                cForm.Dispose()
+            End If
+            cForm = Nothing
         End Try
 
     End Sub
@@ -865,6 +881,11 @@ Partial Public Class FRMXXCOMS
 
         Catch ex As Exception
             Call GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        Finally
+            If Not cForm Is Nothing Then
+                cForm.Dispose()
+            End If
+            cForm = Nothing
         End Try
 
     End Sub
