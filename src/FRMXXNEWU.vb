@@ -204,7 +204,7 @@ Public Class FRMXXNEWU
             ValidaLastControl()
 
             ' Pending edits are saved first so that the tick selection below reads the saved rows.
-            Salva()
+            If Not Salva() Then Return
 
             Dim drNoSocial() As DataRow = dsOrga.Tables("NOSOCIAL").Select("xx_sel = 'S'")
 
