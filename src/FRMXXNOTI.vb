@@ -242,6 +242,8 @@ Public Class FRMXXNOTI
     Public Overridable Sub cmdConferma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdConferma.Click
         Try
 
+            dcNotify.EndEdit()
+
             ' On failure the dialog stays open, so the choices are kept and saving can be retried.
             If Not oCleSoci.SalvaNotifiche(NTSCInt(oCallParams.dPar1), dttNotify) Then
                 Exit Sub
