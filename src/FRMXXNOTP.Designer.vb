@@ -315,7 +315,7 @@ Partial Class FRMXXNOTP
         '
         'cbFile3
         '
-        Me.cbFile3.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+        Me.cbFile3.Cursor = System.Windows.Forms.Cursors.Default
         Me.cbFile3.DataSource = Nothing
         Me.cbFile3.DisplayMember = ""
         Me.cbFile3.Location = New System.Drawing.Point(343, 110)
@@ -331,7 +331,7 @@ Partial Class FRMXXNOTP
         '
         'cbFile2
         '
-        Me.cbFile2.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cbFile2.Cursor = System.Windows.Forms.Cursors.Default
         Me.cbFile2.DataSource = Nothing
         Me.cbFile2.DisplayMember = ""
         Me.cbFile2.Location = New System.Drawing.Point(343, 72)
@@ -347,7 +347,7 @@ Partial Class FRMXXNOTP
         '
         'cbFile1
         '
-        Me.cbFile1.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cbFile1.Cursor = System.Windows.Forms.Cursors.Default
         Me.cbFile1.DataSource = Nothing
         Me.cbFile1.DisplayMember = ""
         Me.cbFile1.Location = New System.Drawing.Point(343, 34)
