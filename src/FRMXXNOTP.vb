@@ -11,6 +11,7 @@ Public Class FRMXXNOTP
     Public oCleSoci As CLEXXSOCI
     Public oCallParams As CLE__CLDP
     Public dttNotifiche As DataTable
+    Private dttNotificheIniziali As DataTable
     ''' <summary>
     ''' The page index is zero-based; the label shows nPagina + 1.
     ''' </summary>
@@ -122,7 +123,7 @@ Public Class FRMXXNOTP
             dttValue.Rows.Add(New Object() {"P", "Predefinito"})
             dttValue.AcceptChanges()
 
-            ' One DataTable instance is the DataSource of all 27 combos.
+            ' Each of the 27 combos gets its own copy of this DataTable as DataSource.
             SettaComboValue(Me.cbComm1, dttValue)
             SettaComboValue(Me.cbComm2, dttValue)
             SettaComboValue(Me.cbComm3, dttValue)
@@ -165,7 +166,7 @@ Public Class FRMXXNOTP
 
         Try
 
-            cbCombo.DataSource = dttValue
+            cbCombo.DataSource = dttValue.Copy()
             cbCombo.DisplayMember = "val"
             cbCombo.ValueMember = "cod"
 
@@ -199,9 +200,10 @@ Public Class FRMXXNOTP
             End If
 
             Me.dttNotifiche = oCallParams.ctlPar1
-            ' This is the baseline that RejectChanges in cmdAnnulla_Click returns to. It also
+            ' This is the baseline that cmdAnnulla_Click returns to. It also
             ' makes every row Unchanged before GeneraInterfaccia deletes unknown users.
             Me.dttNotifiche.AcceptChanges()
+            Me.dttNotificheIniziali = Me.dttNotifiche.Copy()
 
             CaricaCombo()
 
@@ -255,6 +257,8 @@ Public Class FRMXXNOTP
         Try
 
             dttNotifiche.RejectChanges()
+            dttNotifiche.Clear()
+            dttNotifiche.Merge(dttNotificheIniziali)
             Me.Close()
 
 
