@@ -68,10 +68,10 @@ Public Class FRMXXSELU
             ' editing.
             Me.grvSelect.NTSAllowDelete = False
             Me.grvSelect.NTSAllowInsert = False
-            Me.grvSelect.NTSAllowUpdate = False
+            Me.grvSelect.NTSAllowUpdate = True
             Me.grvUser.NTSAllowDelete = False
             Me.grvUser.NTSAllowInsert = False
-            Me.grvUser.NTSAllowUpdate = False
+            Me.grvUser.NTSAllowUpdate = True
 
             Me.NTSScriptExec("InitControls", Me, Nothing)
 
