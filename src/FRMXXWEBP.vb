@@ -100,6 +100,7 @@ Partial Public Class FRMXXWEBP
     Try
       ' The handler is detached while the loaded address is written back, so this write cannot
       ' start another navigation; it is always reattached afterwards.
+      If Not e.Url.Equals(Me.wbPage.Url) Then Exit Sub
       RemoveHandler edSiteLink.ValidatedAndChanged, AddressOf edSiteLink_ValidatedAndChanged
       Me.edSiteLink.Text = e.Url.ToString
       AddHandler edSiteLink.ValidatedAndChanged, AddressOf edSiteLink_ValidatedAndChanged
