@@ -27,6 +27,11 @@ Partial Class NTSXXCOLB
 
     Public Overrides Sub InitializeComponent()
         MyBase.InitializeComponent()
+        Me.pnAll = MyBase.pnAll
+        Me.lbPost = MyBase.lbPost
+        Me.cmdNuovo = MyBase.cmdNuovo
+        Me.lbCounter = MyBase.lbCounter
+        Me.cmdApri = MyBase.cmdApri
         ' 
         ' pnAll
         ' 
