@@ -392,7 +392,7 @@ Partial Public Class NTSXXCOMM
         End Try
     End Sub
 
-    Public Overridable Sub PULSANTI_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles cmdSiPiace.MouseEnter, cmdNoPiace.MouseEnter
+    Public Overridable Sub PULSANTI_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles cmdSiPiace.MouseEnter, cmdNoPiace.MouseEnter, cmdForsePiace.MouseEnter
         Try
 
             ' The hover colour is applied only over the normal button colour.
@@ -454,9 +454,9 @@ Partial Public Class NTSXXCOMM
             drRow = dtLike.Select("spk_valore = 'S'")
             cmdSiPiace.Text = NTSCStr(drRow.Length)
             If dtLike.Select("spk_valore = 'S' AND spk_opnome = " & CStrSQL(oApp.User.Nome)).Length = 0 Then
-                cmdSiPiace.Image = Drawing.Image.FromFile(oApp.ChildImageDir & "\mipiace_spento.png")
+                ImpostaImmagine(cmdSiPiace, oApp.ChildImageDir & "\mipiace_spento.png")
             Else
-                cmdSiPiace.Image = Drawing.Image.FromFile(oApp.ChildImageDir & "\mipiace_acceso.png")
+                ImpostaImmagine(cmdSiPiace, oApp.ChildImageDir & "\mipiace_acceso.png")
             End If
 
             If drRow.Length > 0 Then
@@ -476,9 +476,9 @@ Partial Public Class NTSXXCOMM
             cmdNoPiace.Text = NTSCStr(drRow.Length)
 
             If dtLike.Select("spk_valore = 'N' AND spk_opnome = " & CStrSQL(oApp.User.Nome)).Length = 0 Then
-                cmdNoPiace.Image = Drawing.Image.FromFile(oApp.ChildImageDir & "\nonmipiace_spento.png")
+                ImpostaImmagine(cmdNoPiace, oApp.ChildImageDir & "\nonmipiace_spento.png")
             Else
-                cmdNoPiace.Image = Drawing.Image.FromFile(oApp.ChildImageDir & "\nonmipiace_acceso.png")
+                ImpostaImmagine(cmdNoPiace, oApp.ChildImageDir & "\nonmipiace_acceso.png")
             End If
             If drRow.Length > 0 Then
                 cmdNoPiace.ToolTip = oApp.Tr(Me, 130015922377744050, "Sono contrari:")
@@ -494,9 +494,9 @@ Partial Public Class NTSXXCOMM
             drRow = dtLike.Select("spk_valore = 'F'")
             cmdForsePiace.Text = NTSCStr(drRow.Length)
             If dtLike.Select("spk_valore = 'F' AND spk_opnome = " & CStrSQL(oApp.User.Nome)).Length = 0 Then
-                cmdForsePiace.Image = Drawing.Image.FromFile(oApp.ChildImageDir & "\domanda_spento.png")
+                ImpostaImmagine(cmdForsePiace, oApp.ChildImageDir & "\domanda_spento.png")
             Else
-                cmdForsePiace.Image = Drawing.Image.FromFile(oApp.ChildImageDir & "\domanda_acceso.png")
+                ImpostaImmagine(cmdForsePiace, oApp.ChildImageDir & "\domanda_acceso.png")
 
             End If
             If drRow.Length > 0 Then
@@ -517,5 +517,11 @@ Partial Public Class NTSXXCOMM
             GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
     End Function
+
+    Private Sub ImpostaImmagine(ByVal oButton As NTSButton, ByVal strFile As String)
+        Dim oOld As Drawing.Image = oButton.Image
+        oButton.Image = Drawing.Image.FromFile(strFile)
+        If oOld IsNot Nothing Then oOld.Dispose()
+    End Sub
 
 End Class
