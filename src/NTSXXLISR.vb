@@ -208,14 +208,15 @@ Partial Public Class NTSXXLISR
 
     Overridable Sub NTSXXLISR_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Try
-            ' bInDragDrop makes one mouse press start at most one DoDragDrop, and MouseUp clears
-            ' it. No drag starts while the editor is visible, so text can be selected with the
-            ' mouse.
+            ' bInDragDrop makes one mouse press start at most one DoDragDrop, and it is cleared
+            ' once the button is released. No drag starts while the editor is visible, so text
+            ' can be selected with the mouse.
             If Not bInDragDrop AndAlso e.Button = Windows.Forms.MouseButtons.Left AndAlso Not edNomeLista.Visible Then
                 bInDragDrop = True
                 ' The tile drags itself, but DragEnter accepts only NTSXXUSER data, so a tile
                 ' dropped on another tile gets no effect.
                 DoDragDrop(Me, DragDropEffects.Move Or DragDropEffects.Link)
+                bInDragDrop = ((Control.MouseButtons And Windows.Forms.MouseButtons.Left) = Windows.Forms.MouseButtons.Left)
             End If
         Catch ex As Exception
             Dim strRet As String
