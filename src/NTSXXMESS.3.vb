@@ -189,8 +189,8 @@ Partial Public Class NTSXXMESS
                 End Select
             End If
 
-            ' The comment height starts from the editor height only when comments exist, and stays
-            ' 0 otherwise.
+            ' The comment height starts from the editor height only when comments exist, and is
+            ' 0 here otherwise.
             If dsTopic.Tables("SUPOSTCO").Rows.Count > 0 Then
                 intAltezzaCommenti = edPrimoMessaggio.Height
                 Dim ctrsocComm As NTSXXCOMM
@@ -340,8 +340,9 @@ Partial Public Class NTSXXMESS
 
             Dim intAltezzaPanel As Integer = Me.Height
             ' The editor's own height is already part of the designer layout, so only the extra
-            ' comment height is added. With no comments intAltezzaCommenti is 0, so this shrinks
-            ' the panel and the floor at the end restores it.
+            ' comment height is added. With no comments the editor height is used, so the panel
+            ' keeps its height and the columns below are compared against the editor.
+            If intAltezzaCommenti = 0 Then intAltezzaCommenti = edPrimoMessaggio.Height
             Me.Height = Me.Height + (intAltezzaCommenti - edPrimoMessaggio.Height)
 
             ' If the user list reaches lower than the comments, the editor and panel grow by the
