@@ -153,8 +153,7 @@ Partial Public Class NTSXXNEWT
             oPar.dPar1 = lAnno
             oPar.dPar2 = lNum
             oPar.dPar3 = lVers
-            AggiungiGestionale(oPar)
-            Return True
+            Return AggiungiGestionale(oPar)
         Catch ex As Exception
             Dim strErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
@@ -170,8 +169,7 @@ Partial Public Class NTSXXNEWT
             oPar.strPar4 = strSerie
             oPar.dPar1 = lAnno
             oPar.dPar2 = lNum
-            AggiungiGestionale(oPar)
-            Return True
+            Return AggiungiGestionale(oPar)
         Catch ex As Exception
             Dim strErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
@@ -187,8 +185,7 @@ Partial Public Class NTSXXNEWT
             oPar.strPar4 = strSerie
             oPar.dPar1 = lAnno
             oPar.dPar2 = lNum
-            AggiungiGestionale(oPar)
-            Return True
+            Return AggiungiGestionale(oPar)
         Catch ex As Exception
             Dim strErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
@@ -201,8 +198,7 @@ Partial Public Class NTSXXNEWT
         Try
             oPar.strPar1 = "W"
             oPar.strPar2 = strUrl
-            AggiungiGestionale(oPar)
-            Return True
+            Return AggiungiGestionale(oPar)
         Catch ex As Exception
             Dim strErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
@@ -215,8 +211,7 @@ Partial Public Class NTSXXNEWT
             oPar.strPar1 = "C"
             oPar.strPar2 = strDitta
             oPar.dPar1 = lConto
-            AggiungiGestionale(oPar)
-            Return True
+            Return AggiungiGestionale(oPar)
         Catch ex As Exception
             Dim strErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
@@ -230,8 +225,7 @@ Partial Public Class NTSXXNEWT
             oPar.strPar1 = "A"
             oPar.strPar2 = strDitta
             oPar.strPar3 = strArt
-            AggiungiGestionale(oPar)
-            Return True
+            Return AggiungiGestionale(oPar)
         Catch ex As Exception
             Dim strErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
@@ -244,8 +238,7 @@ Partial Public Class NTSXXNEWT
             oPar.strPar1 = "S"
             oPar.strPar2 = strDitta
             oPar.dPar1 = lWss
-            AggiungiGestionale(oPar)
-            Return True
+            Return AggiungiGestionale(oPar)
         Catch ex As Exception
             Dim strErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
@@ -258,8 +251,7 @@ Partial Public Class NTSXXNEWT
             oPar.strPar1 = "L"
             oPar.strPar2 = strDitta
             oPar.dPar1 = lLead
-            AggiungiGestionale(oPar)
-            Return True
+            Return AggiungiGestionale(oPar)
         Catch ex As Exception
             Dim strErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
@@ -272,8 +264,7 @@ Partial Public Class NTSXXNEWT
             oPar.strPar1 = "Y"
             oPar.strPar2 = strDitta
             oPar.dPar1 = lCrac
-            AggiungiGestionale(oPar)
-            Return True
+            Return AggiungiGestionale(oPar)
         Catch ex As Exception
             Dim strErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
@@ -286,8 +277,7 @@ Partial Public Class NTSXXNEWT
             oPar.strPar1 = "K"
             oPar.strPar2 = strDitta
             oPar.dPar1 = lOpportun
-            AggiungiGestionale(oPar)
-            Return True
+            Return AggiungiGestionale(oPar)
         Catch ex As Exception
             Dim strErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
@@ -363,7 +353,7 @@ Partial Public Class NTSXXNEWT
                 oPar.strPar1 = "F"
                 oPar.strPar2 = strFile
                 oPar.strPar3 = strId
-                AggiungiGestionale(oPar)
+                Return AggiungiGestionale(oPar)
             End If
             Return True
         Catch ex As Exception
@@ -372,14 +362,14 @@ Partial Public Class NTSXXNEWT
     End Function
 
     ''' <summary>
-    ''' Compares each arFile item's strId with the given id, casting every item to NTSXXFILE.
+    ''' Compares the strId of each NTSXXFILE item in arFile with the given id.
     ''' </summary>
     Public Overridable Function EsisteFile(ByVal strID As String) As Boolean
         Dim nIdx As Integer
         Try
 
             For nIdx = 0 To arFile.Count - 1
-                If CType(arFile(nIdx), NTSXXFILE).strId = strID Then
+                If TypeOf arFile(nIdx) Is NTSXXFILE AndAlso CType(arFile(nIdx), NTSXXFILE).strId = strID Then
                     Return True
                 End If
             Next nIdx
