@@ -484,6 +484,9 @@ Partial Public Class NTSXXNEWT
             End If
         Catch ex As Exception
             Dim strErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        Finally
+            If Not FrmSEL Is Nothing Then FrmSEL.Dispose()
+            FrmSEL = Nothing
         End Try
     End Sub
 
@@ -506,6 +509,9 @@ Partial Public Class NTSXXNEWT
             End If
         Catch ex As Exception
             Dim strErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        Finally
+            If Not FrmSEL Is Nothing Then FrmSEL.Dispose()
+            FrmSEL = Nothing
         End Try
     End Sub
 
