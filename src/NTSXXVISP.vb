@@ -342,7 +342,7 @@ Public Class NTSXXVISP
             If vScrollNotizie IsNot Nothing AndAlso vScrollNotizie.Visible Then
                ' A standard wheel notch has a Delta of 120, which moves the scrollbar by 12 units,
                ' that is 60 px.
-               vScrollNotizie.Value = vScrollNotizie.Value - CLN__STD.NTSCInt(e.Delta / 10)
+               vScrollNotizie.Value = Math.Max(vScrollNotizie.Minimum, Math.Min(vScrollNotizie.Maximum, vScrollNotizie.Value - CLN__STD.NTSCInt(e.Delta / 10)))
 
                pnNotizieScroll.Top = _
                      CLN__STD.NTSCInt( _
@@ -396,6 +396,8 @@ Public Class NTSXXVISP
          Else
             pnNotizieScroll.Width = pnNotizieFill.Width
             pnNotizieScroll.Height = pnNotizieFill.Height
+            pnNotizieScroll.Top = 0
+            vScrollNotizie.Value = vScrollNotizie.Minimum
             vScrollNotizie.Visible = False
          End If
 
