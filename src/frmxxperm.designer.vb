@@ -230,7 +230,7 @@ Partial Class FRMXXPERM
         'cbSpt_notifypost
         '
         Me.cbSpt_notifypost.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.cbSpt_notifypost.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+        Me.cbSpt_notifypost.Cursor = System.Windows.Forms.Cursors.Default
         Me.cbSpt_notifypost.DataSource = Nothing
         Me.cbSpt_notifypost.DisplayMember = ""
         Me.cbSpt_notifypost.Location = New System.Drawing.Point(166, 23)
@@ -340,7 +340,7 @@ Partial Class FRMXXPERM
         'cbSpt_cancomm
         '
         Me.cbSpt_cancomm.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.cbSpt_cancomm.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cbSpt_cancomm.Cursor = System.Windows.Forms.Cursors.Default
         Me.cbSpt_cancomm.DataSource = Nothing
         Me.cbSpt_cancomm.DisplayMember = ""
         Me.cbSpt_cancomm.Location = New System.Drawing.Point(166, 23)
