@@ -229,7 +229,7 @@ Partial Class FRMXXNOTI
         'cbSur_notifypost
         '
         Me.cbSur_notifypost.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.cbSur_notifypost.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cbSur_notifypost.Cursor = System.Windows.Forms.Cursors.Default
         Me.cbSur_notifypost.DataSource = Nothing
         Me.cbSur_notifypost.DisplayMember = ""
         Me.cbSur_notifypost.Location = New System.Drawing.Point(166, 23)
