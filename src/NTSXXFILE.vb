@@ -393,10 +393,11 @@ Partial Public Class NTSXXFILE
 
             End If
             ' bInDragDrop stops a new drag from starting on every move while the button is held.
-            ' MouseUp resets it.
+            ' It is cleared once the button is released.
             If bInDragDrop = False AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
                 bInDragDrop = True
                 DoDragDrop(Me, DragDropEffects.Move Or DragDropEffects.Link)
+                bInDragDrop = ((Control.MouseButtons And Windows.Forms.MouseButtons.Left) = Windows.Forms.MouseButtons.Left)
             End If
         Catch ex As Exception
             Dim strErrore As String = CLN__STD.GestError(ex, Me, , oApp.InfoError, oApp.ErrorLogFile, True)

@@ -616,12 +616,13 @@ Partial Public Class NTSXXGEST
                     frmImag = Nothing
                 End If
             End If
-            ' bInDragDrop lets only one drag start per button press. It is reset in MouseUp.
+            ' bInDragDrop lets only one drag start per button press. It is cleared on release.
             ' DoDragDrop does not return until the drop ends, and the tile itself is the dragged
             ' data.
             If Not bInDragDrop AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
                 bInDragDrop = True
                 DoDragDrop(Me, DragDropEffects.Move Or DragDropEffects.Link)
+                bInDragDrop = ((Control.MouseButtons And Windows.Forms.MouseButtons.Left) = Windows.Forms.MouseButtons.Left)
             End If
         Catch exc As Exception
             CLN__STD.GestError(exc, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)

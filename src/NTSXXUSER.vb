@@ -331,10 +331,11 @@ Partial Public Class NTSXXUSER
   Public Overridable Sub NTSXXUSER_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
     Try
       ' DoDragDrop blocks until the drag ends, and MouseMove keeps firing while the left button is
-      ' held. The flag stops a second drag from starting, and MouseUp clears it.
+      ' held. The flag stops a second drag from starting until the button is released.
       If Not bInDragDrop AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
         bInDragDrop = True
         Me.DoDragDrop(Me, Windows.Forms.DragDropEffects.Move Or Windows.Forms.DragDropEffects.Link)
+        bInDragDrop = ((Control.MouseButtons And Windows.Forms.MouseButtons.Left) = Windows.Forms.MouseButtons.Left)
       End If
     Catch ex As Exception
       Dim strErr As String = CLN__STD.GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
