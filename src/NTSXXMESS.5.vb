@@ -34,8 +34,8 @@ Partial Public Class NTSXXMESS
     End Sub
 
     Public Overridable Sub cmdPermessi_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPermessi.Click
+        Dim oFrmPerm As FRMXXPERM = Nothing
         Try
-            Dim oFrmPerm As FRMXXPERM
             Dim cl As New CLE__CLDP
             oFrmPerm = NTSNewFormModal("FRMXXPERM")
 
@@ -64,6 +64,11 @@ Partial Public Class NTSXXMESS
         Catch ex As Exception
             Dim strMessage As String
             strMessage = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        Finally
+            If Not oFrmPerm Is Nothing Then
+                oFrmPerm.Dispose()
+            End If
+            oFrmPerm = Nothing
         End Try
     End Sub
 
@@ -310,8 +315,9 @@ Partial Public Class NTSXXMESS
     End Sub
 
     Public Overridable Sub tlbWeb_Click(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbWeb.ItemClick
+        Dim oFrm As FRMXXWEBP = Nothing
         Try
-            Dim oFrm As FRMXXWEBP = NTSNewFormModal("FRMXXWEBP")
+            oFrm = NTSNewFormModal("FRMXXWEBP")
             If Not oFrm.Init(oMenu, Nothing, oParent.DittaCorrente, Nothing) Then
                 Exit Sub
             End If
@@ -332,6 +338,11 @@ Partial Public Class NTSXXMESS
         Catch ex As Exception
             Dim strMessage As String
             strMessage = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        Finally
+            If Not oFrm Is Nothing Then
+                oFrm.Dispose()
+            End If
+            oFrm = Nothing
         End Try
     End Sub
 
@@ -369,6 +380,11 @@ Partial Public Class NTSXXMESS
         Catch ex As Exception
             Dim strMessage As String
             strMessage = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        Finally
+            If Not oFrm Is Nothing Then
+                oFrm.Dispose()
+            End If
+            oFrm = Nothing
         End Try
     End Sub
     Public Overridable Sub tlbOrdini_Click(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbOrdini.ItemClick
@@ -401,6 +417,11 @@ Partial Public Class NTSXXMESS
         Catch ex As Exception
             Dim strMessage As String
             strMessage = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        Finally
+            If Not oFrm Is Nothing Then
+                oFrm.Dispose()
+            End If
+            oFrm = Nothing
         End Try
     End Sub
     Public Overridable Sub tlbDocumenti_Click(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbDocumenti.ItemClick
