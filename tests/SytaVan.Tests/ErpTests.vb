@@ -316,9 +316,15 @@ Public Class ErpTests
         f.tlbRecordCancella.PerformClick() : Pump(100)
         Assert.Equal(0, Conta("SELECT 1 FROM organig WHERE og_descont = 'Da Cancellare'"))
 
+        ' a row that cannot be saved stops the generation before anything is asked or created
+        Messaggi.Clear()
+        Dim rVuota As DataRow = t.NewRow : t.Rows.Add(rVuota)
         For Each r As DataRow In t.Rows
             r("xx_sel") = "S"
         Next
+        f.tlbGenera.PerformClick() : Pump(100)
+        Assert.Equal({"Indicare il cognome o il nome della persona."}, Messaggi) : Messaggi.Clear()
+        t.Rows.Remove(rVuota)
         f.tlbGenera.PerformClick() : Pump(100)
         Assert.StartsWith("Sono stati selezionati 3 utenti", Messaggi.Last) : Messaggi.Clear()
         Assert.Equal({"GIANPIERO.DAMICO|E|D'Amico", "BARTOLOMEO.LUNGHISSI|E|Lunghissimocognome", "PAOLO.GIALLI2|E|Gialli"},

@@ -168,6 +168,10 @@ Public Class PostTests
         ceNewt.edMessaggio.Text = "Nuovo post"
         Assert.True(ceNewt.AggiungiFile(strAllegato, ""))
         Assert.True(ceNewt.AggiungiWeb("http://example.com/"))
+        ' a tile dropped in after the web page and then dropped on the delete button goes again
+        ceNewt.NTSXXNEWT_DragDrop(ceNewt, New DragEventArgs(New DataObject(New NTSXXFILE With {.strFile = "trascinato.txt", .strId = "T1"}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)) : Pump()
+        ceNewt.NTSXXNEWT_DragDrop(ceNewt.cmdCancFile, New DragEventArgs(New DataObject(ceNewt.arFile(2)), 0, 0, 0, DragDropEffects.Link, DragDropEffects.Link))
+        Assert.Equal(2, ceNewt.arFile.Count)
         Assert.True(ceNewt.AggiungiUtente("MARIO.ROSSI"))
         Pump()
         ceNewt.cmdConferma.PerformClick() : Pump()

@@ -230,6 +230,9 @@ Public Class UserTests
                                   Dim i As Integer = n.dttNotifiche.Rows.Cast(Of DataRow).ToList.FindIndex(Function(r) CStr(r("sn_coperat")) = strPrimo)
                                   If i >= 0 AndAlso i < 9 Then strMostrato = CStr(CType(n.pnAll.Controls("cbComm" & (i + 1)), NTSComboBox).SelectedValue)
                                   CType(n.pnAll.Controls("cbComm" & (i + 1)), NTSComboBox).SelectedValue = "N"
+                                  ' a choice carried to the next page is undone by Annulla too
+                                  n.cmdProssimo.PerformClick() : Pump(100)
+                                  Assert.Equal("Pagina 2 di 2", n.lbPage.Text)
                                   n.cmdAnnulla.PerformClick()
                                   Return DialogResult.Cancel
                               End Function
@@ -237,6 +240,7 @@ Public Class UserTests
         m.cmdNotifiche.PerformClick() : Pump(100)
         Assert.Equal("S", strMostrato)
         Assert.Equal(2, Conta("SELECT 1 FROM supostn WHERE sn_postid = 1 AND sn_notifycomm || sn_notifylike || sn_notifymod <> 'PPP'"))
+        Assert.Equal("SPP", Query("SELECT sn_notifycomm || sn_notifylike || sn_notifymod FROM supostn WHERE sn_postid = 1 AND sn_coperat = @p0", strPrimo).Rows(0)(0))
 
         ' from the composer (cards): a recipient and the author, confirmed before Pubblica, stored with the new post
         Modali("FRMXXNOTP") = Function(f As Form)
