@@ -261,8 +261,6 @@ Namespace SytaVan
             Properties = New NTSEditProperties(Me)
             DropDownStyle = ComboBoxStyle.DropDownList
             DrawMode = DrawMode.OwnerDrawFixed
-            ' Its own binding context: combos that share one list keep their own positions.
-            BindingContext = New BindingContext()
         End Sub
 
         ''' <summary>The combo's caption (used in messages about it).</summary>
