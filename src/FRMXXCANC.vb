@@ -157,7 +157,7 @@ Partial Public Class FRMXXCANC
             grUser.DataSource = dcUser
 
             grvUser.NTSAllowDelete = False
-            grvUser.NTSAllowUpdate = False
+            grvUser.NTSAllowUpdate = True
             grvUser.NTSAllowInsert = False
 
             GctlSetRoules()
