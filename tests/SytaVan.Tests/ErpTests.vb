@@ -47,7 +47,7 @@ Public Class ErpTests
                      " coalesce(spd_conto, 0) || ':' || coalesce(spd_codart, '') || ':' || coalesce(spd_int1, 0) FROM supostd WHERE spd_postid = @p0 ORDER BY spd_riga", lPost).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray
     End Function
 
-    ''' <summary>Job 1 (FRMXXCOMS, grids): account and article from the zooms, document, order and offer from FRMXXSELD
+    ''' <summary>From FRMXXCOMS (grids): account and article from the zooms, document, order and offer from FRMXXSELD
     ''' (which refuses a record that does not exist), a WSS question; each link's tile caption.</summary>
     <Fact>
     Public Sub LinksRecordsFromTheCommentForm()
@@ -81,7 +81,7 @@ Public Class ErpTests
         End Try
     End Sub
 
-    ''' <summary>Job 1 (composer, cards): a document from FRMXXSELD, an account from the zoom and, with AbilitaAllegatoWSS,
+    ''' <summary>From the composer (cards): a document from FRMXXSELD, an account from the zoom and, with AbilitaAllegatoWSS,
     ''' a WSS question become the new post's links; the post card's Allegati menu links an account and a document to it.</summary>
     <Fact>
     Public Sub LinksRecordsFromTheComposer()
@@ -116,7 +116,7 @@ Public Class ErpTests
         End Try
     End Sub
 
-    ''' <summary>Job 2: a linked record opens its host form with the "APRI;..." command the tile builds.</summary>
+    ''' <summary>A linked record opens its host form with the "APRI;..." command the tile builds.</summary>
     <Fact>
     Public Sub OpensLinkedRecordsInTheHost()
         For Each k As String() In {New String() {"strPar1=D", "strPar3=A", "dPar1=2026", "strPar4= ", "dPar2=1", "FRMVEBOLL", "APRI;A;2026; ;000000001"},
@@ -136,7 +136,7 @@ Public Class ErpTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 3: Nuovo from a customer with a lead and from a lead tile opens the host forms with the code's parameters;
+    ''' <summary>Nuovo from a customer with a lead and from a lead tile opens the host forms with the code's parameters;
     ''' a customer without a lead has no offer, activity or history.</summary>
     <Fact>
     Public Sub NewFromCustomerAndLeadTiles()
@@ -164,7 +164,7 @@ Public Class ErpTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 4: FRMXXNEWP from an ERP document: the account's social people are recipients, the document is linked.</summary>
+    ''' <summary>FRMXXNEWP from an ERP document: the account's social people are recipients, the document is linked.</summary>
     <Fact>
     Public Sub NewPostPrefilledFromADocument()
         Dim dtt As New DataTable
@@ -201,7 +201,7 @@ Public Class ErpTests
         Assert.Equal("", String.Join(" | ", Messaggi)) ' (the cards' loading threads, stopped by the cancel, are logged)
     End Sub
 
-    ''' <summary>Job 5: F5 in the filter: documents through the zoom, orders through FRMXXSEOR, offers through FRMXXSEOF.</summary>
+    ''' <summary>F5 in the filter: documents through the zoom, orders through FRMXXSEOR, offers through FRMXXSEOF.</summary>
     <Fact>
     Public Sub FilterPickersFillTheDocumentFields()
         Dim f As FRMXXFILT = Nothing
@@ -240,7 +240,7 @@ Public Class ErpTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 6: an article tile with an image opens the preview under the tile without taking the focus;
+    ''' <summary>An article tile with an image opens the preview under the tile without taking the focus;
     ''' an article whose image file is missing opens none; a file tile of an attached image shows its thumbnail and the preview.</summary>
     <Fact>
     Public Sub ArticleImagePreview()
@@ -281,7 +281,7 @@ Public Class ErpTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 7 and the operator names: FRMXXNEWU generates NOME.COGNOME operators (cleaned, numbered when taken),
+    ''' <summary>FRMXXNEWU generates NOME.COGNOME operators (cleaned, numbered when taken),
     ''' saves, restores and deletes rows of a customer's people.</summary>
     <Fact>
     Public Sub CreatesSocialUsersFromTheOrganisation()
@@ -335,7 +335,7 @@ Public Class ErpTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 8 and what the purge removes and keeps: only the chosen kinds of data of the ticked users, after Yes.</summary>
+    ''' <summary>The purge removes only the chosen kinds of data of the ticked users, after Yes.</summary>
     <Fact>
     Public Sub PurgesOnlyTheChosenDataOfTheTickedUsers()
         Query("INSERT INTO supostt (spt_postid, codditt, spt_opnome, spt_testo, spt_ultagg) VALUES (1, 'PROVA', 'MARIO.ROSSI', 'di Mario', now()), (2, 'PROVA', 'admin', 'di admin', now())")

@@ -61,7 +61,7 @@ Public Class PostTests
         File.WriteAllText(strAllegato, "contenuto di prova")
     End Sub
 
-    ''' <summary>Job 1, cards: the latest 5 posts, each with author, text, visibility and the last comments; "Mostra più notizie" adds the rest.</summary>
+    ''' <summary>The wall in cards: the latest 5 posts, each with author, text, visibility and the last comments; "Mostra più notizie" adds the rest.</summary>
     <Fact>
     Public Sub WallShowsLatestCardsAndMoreOnRequest()
         For i As Integer = 1 To 7
@@ -98,7 +98,7 @@ Public Class PostTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 1, grid: one row a post with its latest comment, text as plain text.</summary>
+    ''' <summary>The wall in grids: one row a post with its latest comment, text as plain text.</summary>
     <Fact>
     Public Sub WallGridListsPostsWithTheirLastComment()
         Environment.SetEnvironmentVariable("SYTAVAN_BIS", "1")
@@ -118,7 +118,7 @@ Public Class PostTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 2: the wall of one user (filter table), and FRMXXFILT's criteria from the start; F5 on an order type picks the order and keeps the form's result.</summary>
+    ''' <summary>The wall of one user (filter table), and FRMXXFILT's criteria from the start; F5 on an order type picks the order and keeps the form's result.</summary>
     <Fact>
     Public Sub FilterDialogNarrowsTheWall()
         Post(1, "MARIO.ROSSI", "Ordine in arrivo", 3)
@@ -159,7 +159,7 @@ Public Class PostTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 3, cards: text, a file (path with "/"), a web page and a recipient; Pubblica stores them and the wall shows the post.</summary>
+    ''' <summary>The composer in cards: text, a file (path with "/"), a web page and a recipient; Pubblica stores them and the wall shows the post.</summary>
     <Fact>
     Public Sub ComposerPublishesPostWithAttachmentsAndRecipient()
         Allegato()
@@ -189,7 +189,7 @@ Public Class PostTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 3, grid: a dropped file tile keeps its name; Annulla stores nothing; Pubblica stores the file.</summary>
+    ''' <summary>The composer in grids: a dropped file tile keeps its name; Annulla stores nothing; Pubblica stores the file.</summary>
     <Fact>
     Public Sub GridComposerKeepsDroppedTileAndAnnullaStoresNothing()
         Environment.SetEnvironmentVariable("SYTAVAN_BIS", "1")
@@ -211,7 +211,7 @@ Public Class PostTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Jobs 4 and 10, in both layouts: a caller opens the composer pre-filled (file, a lead link, recipients, text, publish at once);
+    ''' <summary>In both layouts: a caller opens the composer pre-filled (file, a lead link, recipients, text, publish at once);
     ''' the record tile then counts the post, "+" opens the composer linked to it and the book opens the filtered wall.</summary>
     <Theory>
     <InlineData(False)>
@@ -255,7 +255,7 @@ Public Class PostTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 5: the card's "Mostra gli altri n commenti" shows them all; in the grid "Apri" opens FRMXXCOMS with the post and its comments.</summary>
+    ''' <summary>The card's "Mostra gli altri n commenti" shows them all; in the grid "Apri" opens FRMXXCOMS with the post and its comments.</summary>
     <Fact>
     Public Sub PostWithAllItsComments()
         Post(1, "MARIO.ROSSI", "Discussione")
@@ -286,7 +286,7 @@ Public Class PostTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 6: for, then against (the vote changes), against again (withdrawn), undecided; a vote on a comment; counts on the buttons.</summary>
+    ''' <summary>For, then against (the vote changes), against again (withdrawn), undecided; a vote on a comment; counts on the buttons.</summary>
     <Fact>
     Public Sub VotesChangeAndWithdraw()
         Post(1, "MARIO.ROSSI", "Votatemi")
@@ -312,7 +312,7 @@ Public Class PostTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 7: a public and an internal comment through NTSXXNEWC; then the comment and the post are deleted from the card.</summary>
+    ''' <summary>A public and an internal comment through NTSXXNEWC; then the comment and the post are deleted from the card.</summary>
     <Fact>
     Public Sub CommentAndDelete()
         Post(1, "admin", "Commentate")
@@ -336,7 +336,7 @@ Public Class PostTests
         Assert.Empty(Carte(frm))
     End Sub
 
-    ''' <summary>Job 8 and 9: on an existing post, permissions change (FRMXXPERM), a user is added, a missing file is
+    ''' <summary>On an existing post, permissions change (FRMXXPERM), a user is added, a missing file is
     ''' reported on Apri, the file is removed; every change moves spt_ultagg.</summary>
     <Fact>
     Public Sub ExistingPostChanges()

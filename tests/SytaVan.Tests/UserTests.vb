@@ -22,7 +22,7 @@ Public Class UserTests
         Return c
     End Function
 
-    ''' <summary>Job 1: search and list filter, add and remove, OK returns the selection; bPar1 wants exactly one.</summary>
+    ''' <summary>Search and list filter, add and remove, OK returns the selection; bPar1 wants exactly one.</summary>
     <Fact>
     Public Sub PickerFiltersAddsAndReturnsTheSelection()
         Dim f As FRMXXSELU = DirectCast(Apri("FRMXXSELU"), FRMXXSELU)
@@ -61,7 +61,7 @@ Public Class UserTests
         Assert.Equal(1, CType(f1.oCallParams.ctlPar1, DataTable).Rows.Count)
     End Sub
 
-    ''' <summary>Job 2: the card shows name and company; its menu creates and removes the relation, adds to and
+    ''' <summary>The card shows name and company; its menu creates and removes the relation, adds to and
     ''' removes from a list, excludes from and includes in a company and opens its targets.</summary>
     <Theory>
     <InlineData(False)>
@@ -136,7 +136,7 @@ Public Class UserTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 3: the list tile shows name and members, renames, takes a dropped card and is deleted.</summary>
+    ''' <summary>The list tile shows name and members, renames, takes a dropped card and is deleted.</summary>
     <Fact>
     Public Sub ListTileRenamesTakesACardAndIsDeleted()
         Dim l As NTSXXLISR = Trova(Of NTSXXLISR)(Apri("NTSXXLISR", "dPar1=1"))
@@ -163,7 +163,7 @@ Public Class UserTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 4: FRMXXNOTI from the card loads the five defaults, Conferma saves them, the next open shows them.</summary>
+    ''' <summary>FRMXXNOTI from the card loads the five defaults, Conferma saves them, the next open shows them.</summary>
     <Fact>
     Public Sub NotificationDefaultsLoadSaveAndShowAgain()
         Dim u As NTSXXUSER = Trova(Of NTSXXUSER)(Apri("NTSXXUSER", "strPar1=MARIO.ROSSI", "bPar5=true"))
@@ -187,7 +187,7 @@ Public Class UserTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 5: per-post notifications, nine users a page: confirmed from FRMXXCOMS (grids), stored, and
+    ''' <summary>Per-post notifications, nine users a page: confirmed from FRMXXCOMS (grids), stored, and
     ''' shown again from the post card (cards), where Annulla keeps them.</summary>
     <Fact>
     Public Sub PostNotificationsPageConfirmAndShowAgain()
@@ -259,7 +259,7 @@ Public Class UserTests
         NessunErrore()
     End Sub
 
-    ''' <summary>Job 6: the message tile shows the last message and participants; Rispondi opens FRMSUMESS with it;
+    ''' <summary>The message tile shows the last message and participants; Rispondi opens FRMSUMESS with it;
     ''' Cancella deletes it after Yes.</summary>
     <Fact>
     Public Sub MessageTileShowsRepliesAndDeletes()
