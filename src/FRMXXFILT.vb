@@ -195,7 +195,7 @@ Partial Public Class FRMXXFILT
 
     End Sub
 
-    Public Overridable Sub FRMXXPERM_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Public Overridable Sub FRMXXFILT_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             ' The combo list is filled before binding, so the stored xx_allegati code already has
             ' an item to select.
@@ -270,7 +270,7 @@ Partial Public Class FRMXXFILT
         End Try
     End Sub
 
-    Public Overridable Sub FRMXXPERM_Keydown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Public Overridable Sub FRMXXFILT_Keydown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Dim frm As FRMXXSEOF = Nothing
         Dim frm1 As FRMXXSEOR = Nothing
         Dim CldP As CLE__CLDP = New CLE__CLDP

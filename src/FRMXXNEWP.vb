@@ -43,7 +43,7 @@ Partial Public Class FRMXXNEWP
 
     End Function
 
-    Public Overridable Sub FRMXXNEWU_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Public Overridable Sub FRMXXNEWP_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim strErrore As String
         Dim iRow As DataRow, dt As New DataTable
         Dim i As Integer, strTemp As String

@@ -120,7 +120,7 @@ Public Class FRMXXSELU
 #Region "FORM ROUTINES"
 
 #Region "Gestione Form"
-    Overridable Sub FRMXXPERM_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Overridable Sub FRMXXSELU_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
 

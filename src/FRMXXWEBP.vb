@@ -73,7 +73,7 @@ Partial Public Class FRMXXWEBP
 
   End Sub
 
-  Public Overridable Sub FRMXXPERM_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Public Overridable Sub FRMXXWEBP_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     Try
       Me.InitControls()
       Me.NTSDisableEnterComeTab()
@@ -85,7 +85,7 @@ Partial Public Class FRMXXWEBP
     End Try
   End Sub
 
-  Public Overridable Sub FRMXXPERM_ActivatedFirst(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ActivatedFirst
+  Public Overridable Sub FRMXXWEBP_ActivatedFirst(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ActivatedFirst
     Try
       MyBase.Opacity = 100
       Me.edSiteLink.Focus()

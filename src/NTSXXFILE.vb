@@ -368,7 +368,7 @@ Partial Public Class NTSXXFILE
             ' right click opens the menu.
             SetSelected(False)
             If e.Button = Windows.Forms.MouseButtons.Left Then
-                NTSXXGEST_MouseHover(Me, Nothing)
+                NTSXXFILE_MouseHover(Me, Nothing)
             End If
             If e.Button = Windows.Forms.MouseButtons.Right Then
                 CreaMenuPop()
@@ -517,7 +517,7 @@ Partial Public Class NTSXXFILE
 
     End Sub
 
-    Public Overridable Sub NTSXXGEST_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbFile.MouseHover
+    Public Overridable Sub NTSXXFILE_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbFile.MouseHover
 
         Try
 

@@ -335,7 +335,7 @@ Public Class NTSXXVISP
     End Sub
 
 
-   Public Overridable Sub FRMXXVISP_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseWheel
+   Public Overridable Sub NTSXXVISP_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseWheel
       Try
          If True = pnNotizie.Visible Then
             ' The scrollbar is Nothing in grid mode and hidden when the content fits.

@@ -211,7 +211,7 @@ Public Class ErpTests
                                                 f.cbXx_allegati.SelectedValue = strTipo
                                                 f.edXx_anno.Text = "2026"
                                                 f.edXx_num.Focus() : Pump(50)
-                                                f.FRMXXPERM_Keydown(f, New KeyEventArgs(Keys.F5))
+                                                f.FRMXXFILT_Keydown(f, New KeyEventArgs(Keys.F5))
                                             End Sub
                                   Zoom("ZOOMDOCUMENTI", "tm_numdoc", 1)
                                   fF5("A")

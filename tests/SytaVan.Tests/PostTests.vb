@@ -92,7 +92,7 @@ Public Class PostTests
         ' the mouse wheel turned past the end of the feed stops there
         Assert.True(oWall.vScrollNotizie.Visible)
         For i As Integer = 1 To 100
-            oWall.FRMXXVISP_MouseWheel(oWall, New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120))
+            oWall.NTSXXVISP_MouseWheel(oWall, New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120))
         Next
         Assert.Equal(oWall.vScrollNotizie.Maximum, oWall.vScrollNotizie.Value)
         NessunErrore()
@@ -146,7 +146,7 @@ Public Class PostTests
                                   flt.cbXx_allegati.SelectedValue = "R" : Pump(100)
                                   flt.edXx_anno.Text = "2026"
                                   flt.edXx_num.Focus() : Pump(100)
-                                  flt.FRMXXPERM_Keydown(flt, New KeyEventArgs(Keys.F5))
+                                  flt.FRMXXFILT_Keydown(flt, New KeyEventArgs(Keys.F5))
                                   Assert.Equal("7", flt.edXx_num.Text.Trim)
                                   flt.ValidateChildren() ' as leaving each field does
                                   Assert.Equal(#12/30/2098#, flt.dttFiltri.Rows(0)("xx_dataa"))
