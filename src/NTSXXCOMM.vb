@@ -518,7 +518,8 @@ Partial Public Class NTSXXCOMM
         End Try
     End Function
 
-    Private Sub ImpostaImmagine(ByVal oButton As NTSButton, ByVal strFile As String)
+    ''' <summary>Loads a vote button's image and disposes the one it replaces. NTSXXMESS uses it too.</summary>
+    Friend Shared Sub ImpostaImmagine(ByVal oButton As NTSButton, ByVal strFile As String)
         Dim oOld As Drawing.Image = oButton.Image
         oButton.Image = Drawing.Image.FromFile(strFile)
         If oOld IsNot Nothing Then oOld.Dispose()

@@ -173,9 +173,9 @@ Partial Public Class NTSXXMESS
 
             ' The icon is lit only when the current user has a row with this value.
             If dt.Select("spk_valore = 'S' AND spk_opnome = " & CStrSQL(oApp.User.Nome)).Length = 0 Then
-                ImpostaImmagine(cmdSiPiace, oApp.ChildImageDir & "\mipiace_spento.png")
+                NTSXXCOMM.ImpostaImmagine(cmdSiPiace, oApp.ChildImageDir & "\mipiace_spento.png")
             Else
-                ImpostaImmagine(cmdSiPiace, oApp.ChildImageDir & "\mipiace_acceso.png")
+                NTSXXCOMM.ImpostaImmagine(cmdSiPiace, oApp.ChildImageDir & "\mipiace_acceso.png")
             End If
 
             ' The tooltip lists the xx_descr of every matching row, one per line, under a heading.
@@ -193,9 +193,9 @@ Partial Public Class NTSXXMESS
             cmdNoPiace.Text = NTSCStr(rsDati.Length)
 
             If dt.Select("spk_valore = 'N' AND spk_opnome = " & CStrSQL(oApp.User.Nome)).Length = 0 Then
-                ImpostaImmagine(cmdNoPiace, oApp.ChildImageDir & "\nonmipiace_spento.png")
+                NTSXXCOMM.ImpostaImmagine(cmdNoPiace, oApp.ChildImageDir & "\nonmipiace_spento.png")
             Else
-                ImpostaImmagine(cmdNoPiace, oApp.ChildImageDir & "\nonmipiace_acceso.png")
+                NTSXXCOMM.ImpostaImmagine(cmdNoPiace, oApp.ChildImageDir & "\nonmipiace_acceso.png")
             End If
 
             If rsDati.Length > 0 Then
@@ -212,9 +212,9 @@ Partial Public Class NTSXXMESS
             cmdForsePiace.Text = NTSCStr(rsDati.Length)
 
             If dt.Select("spk_valore = 'F' AND spk_opnome = " & CStrSQL(oApp.User.Nome)).Length = 0 Then
-                ImpostaImmagine(cmdForsePiace, oApp.ChildImageDir & "\domanda_spento.png")
+                NTSXXCOMM.ImpostaImmagine(cmdForsePiace, oApp.ChildImageDir & "\domanda_spento.png")
             Else
-                ImpostaImmagine(cmdForsePiace, oApp.ChildImageDir & "\domanda_acceso.png")
+                NTSXXCOMM.ImpostaImmagine(cmdForsePiace, oApp.ChildImageDir & "\domanda_acceso.png")
             End If
 
             If rsDati.Length > 0 Then
@@ -237,12 +237,6 @@ Partial Public Class NTSXXMESS
             GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
     End Function
-
-    Private Sub ImpostaImmagine(ByVal oButton As NTSButton, ByVal strFile As String)
-        Dim oOld As Image = oButton.Image
-        oButton.Image = Image.FromFile(strFile)
-        If oOld IsNot Nothing Then oOld.Dispose()
-    End Sub
 
     ''' <summary>
     ''' Rebuilds the right panel of files and linked records from SUPOSTD, and hides it when there
