@@ -256,7 +256,6 @@ Public Class FRMXXNOTP
 
         Try
 
-            dttNotifiche.RejectChanges()
             dttNotifiche.Clear()
             dttNotifiche.Merge(dttNotificheIniziali)
             Me.Close()
