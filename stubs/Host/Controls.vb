@@ -618,15 +618,6 @@ Namespace SytaVan
 
     Public Class NTSVScrollBarDvx
         Inherits VScrollBar
-        ''' <summary>A value out of range is kept within Minimum..Maximum, as the host's scroll bar does.</summary>
-        Public Shadows Property Value As Integer
-            Get
-                Return MyBase.Value
-            End Get
-            Set(ByVal value As Integer)
-                MyBase.Value = Math.Max(Minimum, Math.Min(Maximum, value))
-            End Set
-        End Property
     End Class
 
     Public Class NTSColorDialog
