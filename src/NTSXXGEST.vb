@@ -129,12 +129,8 @@ Partial Public Class NTSXXGEST
 
     Public Overridable Sub SetControlText(ByVal oControl As Windows.Forms.Control, ByVal strTesto As String)
         Try
-            ' Only the worker-thread path goes through here, so only that path caps label text at
-            ' 20 characters. For example, a 23-character text keeps its first 20. With IsBis the
-            ' text is assigned uncut.
-            If strTesto.Length > 20 Then
-                strTesto = strTesto.Remove(20)
-            End If
+            ' Only the worker-thread path goes through here. The text is assigned as the Crea*
+            ' methods made it, as with IsBis.
             oControl.Text = strTesto
         Catch exc As Exception
             CLN__STD.GestError(exc, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
@@ -390,6 +386,7 @@ Partial Public Class NTSXXGEST
             If IsBis() Then
                 lbLinea1.Text = strLink
                 lbLinea2.Text = ""
+                uriLink = New Uri(strLink)
             Else
                 uriLink = New Uri(strLink)
                 Invoke(oSetControlText, lbLinea1, uriLink.Authority)

@@ -116,7 +116,8 @@ Public Class ErpTests
         End Try
     End Sub
 
-    ''' <summary>A linked record opens its host form with the "APRI;..." command the tile builds.</summary>
+    ''' <summary>A linked record opens its host form with the "APRI;..." command the tile builds; a web link, also in
+    ''' the grid layout, opens its address. The card's labels keep the number and the total.</summary>
     <Fact>
     Public Sub OpensLinkedRecordsInTheHost()
         For Each k As String() In {New String() {"strPar1=D", "strPar3=A", "dPar1=2026", "strPar4= ", "dPar2=1", "FRMVEBOLL", "APRI;A;2026; ;000000001"},
@@ -126,6 +127,7 @@ Public Class ErpTests
                                    New String() {"strPar1=A", "strPar3=ART001", "FRMMGARTI", "APRI;ART001"}}
             Dim aPar As String() = {"NTSXXGEST", "strPar2=PROVA"}.Concat(k.Take(k.Length - 2)).ToArray
             Dim g As NTSXXGEST = Trova(Of NTSXXGEST)(Apri(aPar))
+            If k(0) = "strPar1=D" Then Assert.Equal({"Fatt. Imm. emessa n°1", "Cliente Alfa S. Tot: 1.220,00"}, {g.lbLinea1.Text, g.lbLinea2.Text})
             g.NTSXXGEST_MouseDown(g, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)) : Pump(100)
             g.tlbApri.PerformClick() : Pump(100)
             Dim h As FRM__HOST = DirectCast(Aperta(k(k.Length - 2)), FRM__HOST)
@@ -133,6 +135,13 @@ Public Class ErpTests
             Assert.Contains("Comando: " & k(k.Length - 1), h.Testo)
             h.Close()
         Next
+        Environment.SetEnvironmentVariable("SYTAVAN_BIS", "1")
+        Dim strAperto As String = ""
+        FRM__CHIL.ProcessHook = Sub(strFile, strArg) strAperto = strFile
+        Dim w As NTSXXGEST = Trova(Of NTSXXGEST)(Apri("NTSXXGEST", "strPar1=W", "strPar2=http://localhost/pagina"))
+        w.NTSXXGEST_MouseDown(w, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)) : Pump(100)
+        w.tlbApri.PerformClick() : Pump(100)
+        Assert.Equal("http://localhost/pagina", strAperto)
         NessunErrore()
     End Sub
 
