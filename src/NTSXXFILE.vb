@@ -37,6 +37,7 @@ Partial Public Class NTSXXFILE
 
     Public Declare Auto Function ExtractAssociatedIcon Lib "shell32" (ByVal hInst As IntPtr, ByVal _
                                               lpIconPath As String, ByRef lpiIcon As Integer) As IntPtr
+    Public Declare Auto Function DestroyIcon Lib "user32" (ByVal hIcon As IntPtr) As Boolean
 
 
     Public Sub New()
@@ -265,8 +266,11 @@ Partial Public Class NTSXXFILE
                 Try
 
                     ' Non-image files show the icon associated with them in the shell. If that
-                    ' fails the error is ignored and the picture keeps its previous image.
-                    oBitmap = System.Drawing.Icon.FromHandle(ExtractAssociatedIcon(Me.Handle, oMenu.getSocialFilesDir() & strFileAndID, 0)).ToBitmap()
+                    ' fails the error is ignored and the picture keeps its previous image. The
+                    ' bitmap is a copy, so the shell's icon handle is released at once.
+                    Dim hIcon As IntPtr = ExtractAssociatedIcon(Me.Handle, oMenu.getSocialFilesDir() & strFileAndID, 0)
+                    oBitmap = System.Drawing.Icon.FromHandle(hIcon).ToBitmap()
+                    DestroyIcon(hIcon)
 
                 Catch ex As Exception
                 End Try
